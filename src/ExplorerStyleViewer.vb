@@ -295,7 +295,7 @@ L0:
             ' The array grows by one for each selected item, so its length matches the selection
             ' count.
             ReDim Preserve FileNames(i)
-            FileNames(i) = dtvwDirectoryPath & "\" & li.Text
+            FileNames(i) = dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & li.Text
             i = i + 1
         Next
 

@@ -10,6 +10,7 @@ Partial Class FileListView
 
     Public Sub New()
         MyBase.New()
+        InitializeComponent()
 
         Me.View = System.Windows.Forms.View.Details
 

@@ -38,7 +38,7 @@ Public Class Form1
             For Each lviFile As ListViewItem In ExplorerStyleViewer.flvFiles.SelectedItems
                 ReDim Preserve strFilePath(intI)
 
-                strFilePath(intI) = ExplorerStyleViewer.dtvwDirectoryPath & "\" & lviFile.Text
+                strFilePath(intI) = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & lviFile.Text
                 intI = intI + 1
             Next
         End If

@@ -227,10 +227,10 @@ Public Class Form3
         Else
             For Each objLI As ListViewItem In My.Forms.ExplorerStyleViewer.flvFiles.SelectedItems
                 ReDim Preserve strs(j)
-                strs(j) = My.Forms.ExplorerStyleViewer.dtvwDirectoryPath & "\" & objLI.Text
+                strs(j) = My.Forms.ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & objLI.Text
                 j = j + 1
             Next
-            Foldername = My.Forms.ExplorerStyleViewer.dtvwDirectoryPath & "\"
+            Foldername = My.Forms.ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar
         End If
 
         ' Tag goes back to 1 here, so the viewer path is used only when the caller sets Tag again
@@ -243,8 +243,8 @@ Public Class Form3
         doc1 = WordApp.Documents.Add
         ' Takes the last folder name for the heading. Both "C:\Photos\Trip\a.jpg" from the dialog
         ' and "C:\Photos\Trip\" from the viewer give "Trip".
-        name1 = Mid(Foldername, 1, (InStrRev(Foldername, "\") - 1))
-        name1 = Mid(name1, InStrRev(name1, "\") + 1)
+        name1 = Mid(Foldername, 1, (InStrRev(Foldername, IO.Path.DirectorySeparatorChar) - 1))
+        name1 = Mid(name1, InStrRev(name1, IO.Path.DirectorySeparatorChar) + 1)
         WordApp.Selection.Font.Size = 9
         If Lang_code = "04" Then WordApp.Selection.TypeText("資料夾：" & name1)
         If Lang_code = "04s" Then WordApp.Selection.TypeText("文件夹: " & name1)
@@ -359,7 +359,7 @@ Public Class Form3
                 tmp_imgname = tempDir + myGuid.ToString + ".jpg"
                 myASPJPEG.Save(tmp_imgname)
                 WordApp.Selection.InsertRowsBelow()
-                WordApp.Selection.TypeText(Mid(str, (InStrRev(str, "\") + 1)))
+                WordApp.Selection.TypeText(Mid(str, (InStrRev(str, IO.Path.DirectorySeparatorChar) + 1)))
                 WordApp.Selection.TypeParagraph()
                 ' AddPicture without LinkToFile embeds the picture, so the temporary file can be
                 ' deleted right after.

@@ -171,8 +171,8 @@ Public Class Form6
                 ' The page is written to the first file's folder and named after that folder. For
                 ' example, C:\Photos\Trip\a.jpg gives C:\Photos\Trip\Trip.htm. If the folder is a
                 ' drive root, the name is "3in1Image".
-                xPath = Mid(xstr, 1, InStrRev(xstr, "\") - 1)
-                If InStrRev(xPath, "\") = 0 Then fname = "3in1Image" Else fname = Trim(Mid(xPath, InStrRev(xPath, "\") + 1))
+                xPath = Mid(xstr, 1, InStrRev(xstr, IO.Path.DirectorySeparatorChar) - 1)
+                If InStrRev(xPath, IO.Path.DirectorySeparatorChar) = 0 Then fname = "3in1Image" Else fname = Trim(Mid(xPath, InStrRev(xPath, IO.Path.DirectorySeparatorChar) + 1))
             Else
                 If Lang_code = "04" Then MsgBox("未選取圖像資料", MsgBoxStyle.Information, "訊息")
                 If Lang_code = "04s" Then MsgBox("未选取图片资料", MsgBoxStyle.Information, "讯息")
@@ -182,12 +182,12 @@ Public Class Form6
         Else
             For Each ffname As ListViewItem In ExplorerStyleViewer.flvFiles.SelectedItems
                 ReDim Preserve fnames(xcount)
-                fnames(xcount) = ExplorerStyleViewer.dtvwDirectoryPath & "\" & ffname.Text
+                fnames(xcount) = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & ffname.Text
                 xcount = xcount + 1
             Next
             ' On this branch xPath and fname stay empty, so the page path becomes
             ' "\3in1_Image.htm".
-            xstr = ExplorerStyleViewer.dtvwDirectoryPath & "\"
+            xstr = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar
         End If
 
         Me.Tag = 1
@@ -195,7 +195,7 @@ Public Class Form6
 
         ' FileOpen in Output mode replaces any existing page of that name. File number 1 stays
         ' open until FileClose below.
-        FileOpen(1, xPath & "\" & fname & ".htm", OpenMode.Output)
+        FileOpen(1, xPath & IO.Path.DirectorySeparatorChar & fname & ".htm", OpenMode.Output)
         PrintLine(1, "<table  BORDER=1 CELLSPACING=0 CELLPADDING=1 >")
         If Lang_code = "04" Then
             Print(1, "<tr><td align=center>檔案名稱</td>")
@@ -241,10 +241,10 @@ Public Class Form6
                 ' The thumbnail is scaled to a height of 120 px while keeping the aspect ratio.
                 ' For example, 4000x3000 becomes 160 px wide.
                 OriginWidth = Int(120 * OriginWidth / OriginHeight)
-                PrintLine(1, "<tr><td>" & HtmlText(Trim(Mid(mfile.fullname, InStrRev(mfile.fullname, "\") + 1))) & "<br>")
+                PrintLine(1, "<tr><td>" & HtmlText(Trim(Mid(mfile.fullname, InStrRev(mfile.fullname, IO.Path.DirectorySeparatorChar) + 1))) & "<br>")
                 ' The src is the bare file name, so the thumbnails resolve only when the page sits
                 ' in the same folder as the images.
-                PrintLine(1, "<img src='" & HtmlText(Trim(Mid(mfile.fullname, InStrRev(mfile.fullname, "\") + 1))) & "' width=" & OriginWidth & " height=120px border=0></td>")
+                PrintLine(1, "<img src='" & HtmlText(Trim(Mid(mfile.fullname, InStrRev(mfile.fullname, IO.Path.DirectorySeparatorChar) + 1))) & "' width=" & OriginWidth & " height=120px border=0></td>")
                 For Each xlst In CheckedListBox1.CheckedItems
                     If xlst = "FileSize(大小)" Then
                         fst = Metadatas("PixelXDimension").value & "x" & Metadatas("PixelYDimension").value & " " & Math.Round(mfile.length / 1000, 0) & "K"
@@ -401,7 +401,7 @@ Public Class Form6
         Print(1, "</table>")
         FileClose(1)
         ' The page is opened with the system's default handler for .htm, and the form then closes.
-        Process.Start(xPath & "\" & fname & ".htm")
+        Process.Start(xPath & IO.Path.DirectorySeparatorChar & fname & ".htm")
         Me.Close()
     End Sub
     ''' <summary>

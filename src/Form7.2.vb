@@ -66,12 +66,12 @@ Partial Public Class Form7
         Else
             For Each item As System.Windows.Forms.ListViewItem In ExplorerStyleViewer.flvFiles.SelectedItems
                 ReDim Preserve arrfile(jj)
-                arrfile(jj) = ExplorerStyleViewer.dtvwDirectoryPath & "\" & item.Text
+                arrfile(jj) = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & item.Text
                 jj = jj + 1
             Next
             ' fullname ends in "\" here, so trimming to the last "\" below still gives the
             ' folder path.
-            fullname = ExplorerStyleViewer.dtvwDirectoryPath & "\"
+            fullname = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar
         End If
 
         Me.Tag = 1
@@ -173,8 +173,8 @@ Partial Public Class Form7
             ' Both of these lines give the name of the folder holding the photos.
             ' "C:\a\b\x.jpg" becomes "C:\a\b" and then "b". An explorer path "C:\a\b\" gives
             ' "b" too.
-            tmpdocx = Mid(fullname, 1, InStrRev(fullname, "\") - 1)
-            tmpdocx = Mid(tmpdocx, InStrRev(tmpdocx, "\") + 1)
+            tmpdocx = Mid(fullname, 1, InStrRev(fullname, IO.Path.DirectorySeparatorChar) - 1)
+            tmpdocx = Mid(tmpdocx, InStrRev(tmpdocx, IO.Path.DirectorySeparatorChar) + 1)
             If ComboBox6.Text = "慈發處" Then
                 ' Outline view lets SeekView move the selection into the first-page header, so
                 ' the logo and text go into the header and not the body.
@@ -602,7 +602,7 @@ Partial Public Class Form7
                 ' Replace removes every occurrence of the extension text in the file name, not
                 ' just the one at the end. It is case-sensitive and uses the extension exactly
                 ' as FileInfo reports it.
-                partNo = Replace(Mid(fname, InStrRev(fname, "\") + 1), imgFile.extension, "")
+                partNo = Replace(Mid(fname, InStrRev(fname, IO.Path.DirectorySeparatorChar) + 1), imgFile.extension, "")
                 strNoChars = ""
                 For idx = 1 To Len(partNo)
                     ' Only characters whose Asc code is above zero are kept. NUL and
@@ -611,7 +611,7 @@ Partial Public Class Form7
                 Next
                 partNo = strMark & BL & strNoChars & "  "
             Else
-                partNo = strMark & BL & Replace(Mid(fname, InStrRev(fname, "\") + 1), imgFile.extension, "") & "  "
+                partNo = strMark & BL & Replace(Mid(fname, InStrRev(fname, IO.Path.DirectorySeparatorChar) + 1), imgFile.extension, "") & "  "
             End If
 
             ' A location typed in TextBox11 overrides the one read from the sidecar files for
@@ -1147,14 +1147,14 @@ Partial Public Class Form7
 
                 If CheckBox6.Checked = True Then partDate = strMark & PN & Replace(Mid(Trim(imgexif("DateTimeOriginal").value), 1, 10), ":", "/") & "  "
                 If CheckBox8.Checked = True Then
-                    partNo = Replace(Mid(fname, InStrRev(fname, "\") + 1), imgFile.extension, "")
+                    partNo = Replace(Mid(fname, InStrRev(fname, IO.Path.DirectorySeparatorChar) + 1), imgFile.extension, "")
                     strNoChars = ""
                     For idx = 1 To Len(partNo)
                         If Asc(Mid(partNo, idx, 1)) > 0 Then strNoChars = strNoChars & Mid(partNo, idx, 1)
                     Next
                     partNo = strMark & BL & strNoChars & "  "
                 Else
-                    partNo = strMark & BL & Replace(Mid(fname, InStrRev(fname, "\") + 1), imgFile.extension, "") & "  "
+                    partNo = strMark & BL & Replace(Mid(fname, InStrRev(fname, IO.Path.DirectorySeparatorChar) + 1), imgFile.extension, "") & "  "
                 End If
 
                 If Trim(TextBox11.Text) <> "" Then

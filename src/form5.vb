@@ -27,11 +27,11 @@ Public Class Form5
                 ' C:\Photos\Trip\a.jpg gives C:\Photos\Trip\Trip.txt. A file at a drive root,
                 ' C:\a.jpg, leaves "C:" with no backslash and gives C:\3in1Image.txt.
                 winfold = winFILE.Getfileinfo(OpenFileDialog1.FileNames(0)).fullname
-                winfold2 = Mid(winfold, 1, InStrRev(winfold, "\") - 1)
-                If InStrRev(winfold2, "\") = 0 Then
+                winfold2 = Mid(winfold, 1, InStrRev(winfold, IO.Path.DirectorySeparatorChar) - 1)
+                If InStrRev(winfold2, IO.Path.DirectorySeparatorChar) = 0 Then
                     winfold3 = "3in1Image"
                 Else
-                    winfold3 = Trim(Mid(winfold2, InStrRev(winfold2, "\") + 1))
+                    winfold3 = Trim(Mid(winfold2, InStrRev(winfold2, IO.Path.DirectorySeparatorChar) + 1))
                 End If
             Else
                 If Lang_code = "04" Then MsgBox("未選取圖像資料", MsgBoxStyle.Information, "訊息")
@@ -42,24 +42,24 @@ Public Class Form5
         Else
             For Each current_selection As ListViewItem In ExplorerStyleViewer.flvFiles.SelectedItems
                 ReDim Preserve sPath_Filename(i_item)
-                sPath_Filename(i_item) = ExplorerStyleViewer.dtvwDirectoryPath + "\" + current_selection.Text
+                sPath_Filename(i_item) = ExplorerStyleViewer.dtvwDirectoryPath + IO.Path.DirectorySeparatorChar + current_selection.Text
                 i_item = i_item + 1
             Next
             ' The trailing backslash lets the same trimming yield the directory itself:
             ' D:\Archive\Event gives D:\Archive\Event\Event.txt.
-            winfold = ExplorerStyleViewer.dtvwDirectoryPath + "\"
-            winfold2 = Mid(winfold, 1, InStrRev(winfold, "\") - 1)
-            If InStrRev(winfold2, "\") = 0 Then
+            winfold = ExplorerStyleViewer.dtvwDirectoryPath + IO.Path.DirectorySeparatorChar
+            winfold2 = Mid(winfold, 1, InStrRev(winfold, IO.Path.DirectorySeparatorChar) - 1)
+            If InStrRev(winfold2, IO.Path.DirectorySeparatorChar) = 0 Then
                 winfold3 = "3in1Image"
             Else
-                winfold3 = Trim(Mid(winfold2, InStrRev(winfold2, "\") + 1))
+                winfold3 = Trim(Mid(winfold2, InStrRev(winfold2, IO.Path.DirectorySeparatorChar) + 1))
             End If
         End If
         Me.Tag = 1
 
         ' Output mode replaces any existing file of that name. Print writes without ending the
         ' line, and PrintLine ends each row.
-        FileOpen(1, winfold2 + "\" + winfold3 + ".txt", OpenMode.Output)
+        FileOpen(1, winfold2 + IO.Path.DirectorySeparatorChar + winfold3 + ".txt", OpenMode.Output)
 
         If Lang_code = "04" Then Print(1, "檔案名稱")
         If Lang_code = "04s" Then Print(1, "文件名")
@@ -123,7 +123,7 @@ Public Class Form5
             If LCase(File.extension) = ".jpg" Or LCase(File.extension) = ".gif" Or LCase(File.extension) = ".tif" Or LCase(File.extension) = ".png" Then
 
                 meta2 = oASPJPEG.OpenInfo(current_selection)
-                Print(1, Trim(Mid(File.fullname, InStrRev(File.fullname, "\") + 1)))
+                Print(1, Trim(Mid(File.fullname, InStrRev(File.fullname, IO.Path.DirectorySeparatorChar) + 1)))
 
                 For Each value As String In CheckedListBox1.CheckedItems
                     ' These branches compare the whole item text, so each string must equal the
@@ -340,7 +340,7 @@ Public Class Form5
         ' The file is closed before Notepad starts so Notepad reads the complete contents. Shell
         ' does not wait for Notepad.
         FileClose(1)
-        Shell("notepad.exe """ + winfold2 + "\" + winfold3 + ".txt""", AppWinStyle.NormalFocus, False)
+        Shell("notepad.exe """ + winfold2 + IO.Path.DirectorySeparatorChar + winfold3 + ".txt""", AppWinStyle.NormalFocus, False)
         Close()
 
     End Sub
