@@ -26,6 +26,34 @@ Friend Module Program
         Return folder
     End Function
 
+    ''' <summary>
+    ''' Opens the folder in the viewer's tree, node by node from the first drive, and selects it, so
+    ''' the file list shows it. Each folder on the way is closed and opened again, which makes the tree
+    ''' read the subfolders of its children anew (the test folders are newer than the tree).
+    ''' </summary>
+    Friend Function ShowFolder(ByVal folder As String) As ListView
+        Dim v As ExplorerStyleViewer = Viewer()
+        Dim tree As TreeView = CType(v.SplitContainer1.Panel1.Controls(0), TreeView)
+        Dim node As TreeNode = tree.Nodes(0)
+        For Each part As String In folder.Split(Path.DirectorySeparatorChar).Where(Function(p) p <> "")
+            For Each child As TreeNode In node.Nodes
+                child.Nodes.Clear()
+            Next
+            node.Collapse()
+            node.Expand()
+            node = node.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = part)
+        Next
+        tree.SelectedNode = node
+        Return CType(v.flvFiles, ListView)
+    End Function
+
+    ''' <summary>Shows the folder and selects the named files in the list, as a user does before the context menu.</summary>
+    Friend Sub SelectFiles(ByVal folder As String, ByVal ParamArray names() As String)
+        For Each item As ListViewItem In ShowFolder(folder).Items
+            item.Selected = names.Contains(item.Text)
+        Next
+    End Sub
+
     ''' <summary>Runs an action and returns what the program and its stand-ins printed meanwhile.</summary>
     Friend Function Printed(ByVal action As Action) As String
         Dim before As TextWriter = Console.Out
