@@ -1242,9 +1242,7 @@ Partial Public Class Form7
                     If strValue <> "" Then strInfo = strInfo & strValue & Chr(11)
                 Next
 
-                ' In the photo loop, values from both files are added to strInfo, .xml values
-                ' first. For the photo named in TextBox12 only one file contributes.
-                If mmmm.Load(xmlFile) Then
+                If Not mmmm.Load(metaFile) And mmmm.Load(xmlFile) Then
                     For Each itemChecked As String In CheckedListBox2.CheckedItems
                         nodeList = mmmm.selectNodes("/axm/table/column[@name='" & Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) & "']")
                         For Each oColumnNode In nodeList

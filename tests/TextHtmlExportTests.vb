@@ -1,0 +1,63 @@
+Public Class TextHtmlExportTests
+
+    ''' <summary>Leaves checked only the given items (Load has set its own defaults by the time the form is shown).</summary>
+    Private Sub CheckOnly(ByVal list As CheckedListBox, ByVal ParamArray items() As Integer)
+        For i As Integer = 0 To list.Items.Count - 1
+            list.SetItemChecked(i, items.Contains(i))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TextExportFromContextMenuWritesFolderTxt()
+        Dim folder = Photos()
+        SelectFiles(folder, "a.jpg", "b.jpg", "notes.txt")
+        ExplorerApp.My.MyProject.Forms.Form5 = Nothing ' a fresh default instance: Shown is raised once per form
+        Dim f = ExplorerApp.My.MyProject.Forms.Form5
+        AddHandler f.Shown, Sub(s, e)
+                                CheckOnly(f.CheckedListBox1, 3, 9, 10) ' WinTitle, FNumber, ExposureTime
+                                CheckOnly(f.CheckedListBox2, 0, 1) ' event, description
+                            End Sub
+        ClickWhenShown(f, f.Button1)
+        Viewer().ExportToNotePadToolStripMenuItem1.PerformClick()
+        Dim lines = File.ReadAllLines(Path.Combine(folder, "photos.txt"))
+        Assert.Equal("Filename,WinTitle,FNumber,ExposureTime,event,description", lines(0))
+        Assert.Contains("a.jpg,Sunrise,2.8,1/250s,Tea ceremony,""Guests, served """"Oolong""""""", lines)
+        Assert.Contains("b.jpg,Harvest,5.6,1/100s,Harvest festival,Farmers at work", lines)
+        Assert.Contains("", lines) ' notes.txt
+        Assert.Equal(4, lines.Length)
+    End Sub
+
+    <Fact>
+    Public Sub HtmlExportFromToolsMenuWritesFolderHtm()
+        Dim folder = Photos()
+        ExplorerApp.My.MyProject.Forms.Form6 = Nothing
+        Dim f = ExplorerApp.My.MyProject.Forms.Form6
+        Dim failure As Exception = Nothing
+        ' Mono's file dialog is a form: fill in its file name box and press Open, as a user would.
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub(s, e)
+                                       Dim dialog = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(o) o.Text = "Open")
+                                       If dialog Is Nothing Then Return
+                                       timer.Stop()
+                                       dialog.Controls.OfType(Of ComboBox).ElementAt(1).Text = String.Join(" ", {"a.jpg", "b.jpg"}.Select(Function(n) """" & Path.Combine(folder, n) & """"))
+                                       dialog.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open").PerformClick()
+                                   End Sub
+            AddHandler f.Shown, Sub(s, e)
+                                    CheckOnly(f.CheckedListBox1, 1, 5) ' WinTitle, DateTimeOriginal
+                                    CheckOnly(f.CheckedListBox2, 0, 1)
+                                    timer.Start()
+                                    failure = Record.Exception(Sub() f.Button1.PerformClick())
+                                    f.Close()
+                                End Sub
+            Viewer().圖像摘要資訊匯出至網頁ToolStripMenuItem.PerformClick()
+        End Using
+        Assert.IsType(Of ComponentModel.Win32Exception)(failure) ' Debian's Mono cannot open the page (PROJECT.md)
+        Dim page = File.ReadAllText(Path.Combine(folder, "photos.htm"))
+        Dim nl = vbCrLf ' PrintLine's line end
+        Assert.Contains("<tr><td align=center>Filename</td><td align=center>WinTitle</td><td align=center>DateTimeOriginal</td><td align=center>event</td><td align=center>description</td></tr>", page)
+        Assert.Contains("<tr><td>a.jpg<br>" & nl & "<img src='a.jpg' width=160 height=120px border=0></td>" & nl &
+                        "<td>Sunrise&nbsp;</td><td>2024:05:01 06:12:30&nbsp;</td><td>Tea ceremony</td><td>&quot;Guests, served &quot;&quot;Oolong&quot;&quot;&quot;</td></tr>", page)
+        Assert.Contains("<tr><td>b.jpg<br>" & nl & "<img src='b.jpg' width=180 height=120px border=0></td>" & nl &
+                        "<td>Harvest&nbsp;</td><td>2023:10:12 15:40:00&nbsp;</td><td>Harvest festival</td><td>Farmers at work</td></tr>", page)
+    End Sub
+End Class
