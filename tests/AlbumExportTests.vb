@@ -19,22 +19,8 @@ Public Class AlbumExportTests
                                 f.CheckedListBox2.SetItemChecked(1, True)
                                 f.Button1.PerformClick()
                             End Sub
-        ' The file dialog and the message box are forms under Mono: pick the two photos, then say OK. The
-        ' dialog opens above the photos, as Mono's thumbnail thread for listed photos can deadlock with Open.
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If o.GetType().Name = "DialogForm" Then
-                                           Dim names = o.Controls.OfType(Of ComboBox).Last(Function(c) c.GetType() Is GetType(ComboBox))
-                                           Dim open = o.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open")
-                                           names.Text = """" & Path.Combine(folder, "a.jpg") & """ """ & Path.Combine(folder, "b.jpg") & """"
-                                           open.PerformClick()
-                                       ElseIf o.GetType().Name = "MessageBoxForm" Then
-                                           o.Close()
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
+        ' The dialog opens above the photos, as Mono's thumbnail thread for listed photos can deadlock with Open.
+        Dim timer = AnswerDialogs(Path.Combine(folder, "a.jpg"), Path.Combine(folder, "b.jpg"))
         Dim out As String
         Try
             out = Printed(Sub() v.圖像摘要資訊匯出WordToolStripMenuItem1.PerformClick())

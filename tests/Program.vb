@@ -67,6 +67,28 @@ Friend Module Program
         Return sw.ToString()
     End Function
 
+    ''' <summary>
+    ''' Answers Mono's file dialogs (forms of type DialogForm) with the given files, typed as a user types them,
+    ''' and closes its message boxes, for as long as the returned timer runs.
+    ''' </summary>
+    Friend Function AnswerDialogs(ByVal ParamArray files() As String) As Timer
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If o.GetType().Name = "DialogForm" Then
+                                           ' The folder box is a ComboBox too, of a type derived from it.
+                                           Dim names = o.Controls.OfType(Of ComboBox).Last(Function(c) c.GetType() Is GetType(ComboBox))
+                                           names.Text = String.Join(" ", files.Select(Function(n) """" & n & """"))
+                                           o.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open").PerformClick()
+                                       ElseIf o.GetType().Name = "MessageBoxForm" Then
+                                           o.Close()
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
     ''' <summary>Clicks the form's Button1 as soon as the form is shown (its dialog would otherwise wait for a user).</summary>
     Friend Sub ClickWhenShown(ByVal form As Form, ByVal button As Button)
         Dim handler As EventHandler = Nothing

@@ -34,18 +34,10 @@ Public Class TextHtmlExportTests
         Dim f = ExplorerApp.My.MyProject.Forms.Form6
         Dim failure As Exception = Nothing
         ' Mono's file dialog is a form: fill in its file name box and press Open, as a user would.
-        Using timer As New Timer With {.Interval = 100}
-            AddHandler timer.Tick, Sub(s, e)
-                                       Dim dialog = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(o) o.Text = "Open")
-                                       If dialog Is Nothing Then Return
-                                       timer.Stop()
-                                       dialog.Controls.OfType(Of ComboBox).ElementAt(1).Text = String.Join(" ", {"a.jpg", "b.jpg"}.Select(Function(n) """" & Path.Combine(folder, n) & """"))
-                                       dialog.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open").PerformClick()
-                                   End Sub
+        Using timer = AnswerDialogs(Path.Combine(folder, "a.jpg"), Path.Combine(folder, "b.jpg"))
             AddHandler f.Shown, Sub(s, e)
                                     CheckOnly(f.CheckedListBox1, 1, 5) ' WinTitle, DateTimeOriginal
                                     CheckOnly(f.CheckedListBox2, 0, 1)
-                                    timer.Start()
                                     failure = Record.Exception(Sub() f.Button1.PerformClick())
                                     f.Close()
                                 End Sub
