@@ -22,18 +22,18 @@ Public Class ExplorerStyleViewer
     Private Structure SHELLEXECUTEINFO
         Public cbSize As Integer
         Public fMask As Integer
-        Public hwnd As String ' Handle expressed as string
+        Public hwnd As IntPtr
         Public lpVerb As String
         Public lpFile As String
         Public lpParameters As String
         Public lpDirectory As String
         Public nShow As Integer
-        Public hInstApp As Integer
+        Public hInstApp As IntPtr
         Public lpIDList As IntPtr
         Public lpClass As String
         Public hkeyClass As IntPtr
         Public dwHotKey As Integer
-        Public hIcon As Integer
+        Public hIcon As IntPtr
         Public hProcess As IntPtr
     End Structure
 
@@ -46,7 +46,7 @@ Public Class ExplorerStyleViewer
     Private Const SEE_MASK_FLAG_NO_UI As Integer = &H400
     Private Const SEE_MASK_NOCLOSEPROCESS As Integer = &H40
     Private Declare Function GetSystemDefaultLangID Lib "kernel32" () As Integer
-    Private Declare Function GetUserDefaultUILanguage Lib "KERNEL32" () As Long
+    Private Declare Function GetUserDefaultUILanguage Lib "KERNEL32" () As Integer
 
     ''' <summary>
     ''' The node's FullPath is used directly as the folder to list, so tree node texts must form a

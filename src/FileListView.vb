@@ -183,12 +183,16 @@ Partial Class FileListView
                 ' Set image details associated with .jpg extension
                 If Path.GetExtension(fi.Name).ToUpper = ".JPG" Then
                     ' These four values must be added in column order: Title, Author, Comments,
-                    ' Date Taken.
-                    Dim oRes = oJpeg.OpenInfo(fi.FullName)
-                    lvi.SubItems.Add(oRes("WinTitle").Value)
-                    lvi.SubItems.Add(oRes("WinAuthor").Value)
-                    lvi.SubItems.Add(oRes("WinComments").Value)
-                    lvi.SubItems.Add(oRes("DateTimeOriginal").Value)
+                    ' Date Taken. A damaged or non-image file gets four blanks like other files.
+                    Try
+                        Dim oRes = oJpeg.OpenInfo(fi.FullName)
+                        lvi.SubItems.Add(oRes("WinTitle").Value)
+                        lvi.SubItems.Add(oRes("WinAuthor").Value)
+                        lvi.SubItems.Add(oRes("WinComments").Value)
+                        lvi.SubItems.Add(oRes("DateTimeOriginal").Value)
+                    Catch
+                        lvi.SubItems.AddRange(New String() {"", "", "", ""})
+                    End Try
                 Else
                     ' Four blanks keep the modified date in the seventh column for files that are
                     ' not JPEGs.

@@ -41,6 +41,13 @@ Public Class Form1
                 strFilePath(intI) = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & lviFile.Text
                 intI = intI + 1
             Next
+            ' With nothing selected there is nothing to export, and Excel is not started.
+            If intI = 0 Then
+                If Lang_code = "04" Then MsgBox("未選取圖像資料", vbInformation, "訊息")
+                If Lang_code = "04s" Then MsgBox("未选取图片资料", vbInformation, "讯息")
+                If (Lang_code <> "04" And Lang_code <> "04s") Then MsgBox("Image File is not selected", vbInformation, "Message")
+                Exit Sub
+            End If
         End If
         Me.Tag = 1
 
@@ -95,6 +102,8 @@ Public Class Form1
             If RadioButton2.Checked And stitle = "作者" Then stitle = "攝影者"
             If RadioButton2.Checked And stitle = "拍照日" Then stitle = "日期"
             If RadioButton2.Checked And stitle = "標題" Then stitle = "地點"
+            If RadioButton2.Checked And stitle = "注解" Then stitle = "描述"
+            If RadioButton2.Checked And stitle = "标题" Then stitle = "地点"
             xlsheet.Range(strfield & "1").Value = stitle
             xlsheet.Range(strfield & "1").Font.Bold = True
 
@@ -159,7 +168,7 @@ Public Class Form1
                             var = Math.Round(CDbl(exif("FNumber").value), 1)
                         End If
                         xlsheet.Range(strfield & intRowI.ToString()).Value = var
-                    ElseIf item = "ExposureTime(快門)" Then
+                    ElseIf item = "ExposureTime(快門)" Or item = "ExposureTime(快门)" Then
                         Dim val As Double = 0
                         Dim var As String
                         ' A time under one second is written as a reciprocal: 0.004 gives "1/250s"

@@ -230,6 +230,13 @@ Public Class Form3
                 strs(j) = My.Forms.ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & objLI.Text
                 j = j + 1
             Next
+            ' With nothing selected there is nothing to export, and Word is not started.
+            If j = 0 Then
+                If Lang_code = "04" Then MsgBox("未選取圖像資料", MsgBoxStyle.Information, "訊息")
+                If Lang_code = "04s" Then MsgBox("未选取图片资料", MsgBoxStyle.Information, "讯息")
+                If Lang_code <> "04" And Lang_code <> "04s" Then MsgBox("Image File is not selected", MsgBoxStyle.Information, "Message")
+                Exit Sub
+            End If
             Foldername = My.Forms.ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar
         End If
 

@@ -185,9 +185,18 @@ Public Class Form6
                 fnames(xcount) = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & ffname.Text
                 xcount = xcount + 1
             Next
-            ' On this branch xPath and fname stay empty, so the page path becomes
-            ' "\3in1_Image.htm".
+            ' With nothing selected there is nothing to export, and no page is written.
+            If xcount = 0 Then
+                If Lang_code = "04" Then MsgBox("未選取圖像資料", MsgBoxStyle.Information, "訊息")
+                If Lang_code = "04s" Then MsgBox("未选取图片资料", MsgBoxStyle.Information, "讯息")
+                If Lang_code <> "04" And Lang_code <> "04s" Then MsgBox("Image File is not selected", MsgBoxStyle.Information, "Message")
+                Exit Sub
+            End If
+            ' The trailing separator lets the same trimming give the folder itself, so the page is
+            ' written into the shown folder and named after it.
             xstr = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar
+            xPath = Mid(xstr, 1, InStrRev(xstr, IO.Path.DirectorySeparatorChar) - 1)
+            If InStrRev(xPath, IO.Path.DirectorySeparatorChar) = 0 Then fname = "3in1Image" Else fname = Trim(Mid(xPath, InStrRev(xPath, IO.Path.DirectorySeparatorChar) + 1))
         End If
 
         Me.Tag = 1
@@ -196,210 +205,213 @@ Public Class Form6
         ' FileOpen in Output mode replaces any existing page of that name. File number 1 stays
         ' open until FileClose below.
         FileOpen(1, xPath & IO.Path.DirectorySeparatorChar & fname & ".htm", OpenMode.Output)
-        PrintLine(1, "<table  BORDER=1 CELLSPACING=0 CELLPADDING=1 >")
-        If Lang_code = "04" Then
-            Print(1, "<tr><td align=center>檔案名稱</td>")
-        End If
-        If Lang_code = "04s" Then
-            Print(1, "<tr><td align=center>文件名</td>")
-        End If
-        If Lang_code <> "04" And Lang_code <> "04s" Then
-            Print(1, "<tr><td align=center>Filename</td>")
-        End If
-        Dim xlst As String
-        Dim fst As String
-        For Each xlst In CheckedListBox1.CheckedItems
-            fst = Trim(xlst)
-            ' For "04", the header shows the text inside the parentheses. For "WinTitle(標題)" that
-            ' is "標題". Every other language shows the prefix, "WinTitle", including "04s".
-            If InStr(xlst, "(") = 0 Then fst = Trim(xlst) Else If Lang_code = "04" Then fst = Mid(xlst, InStr(xlst, "(") + 1, InStr(xlst, ")") - InStr(xlst, "(") - 1) Else fst = Mid(xlst, 1, InStr(xlst, "(") - 1)
-            Print(1, "<td align=center>" & fst & "</td>")
-        Next
-        For Each xlst In CheckedListBox2.CheckedItems
-            fst = Trim(xlst)
-            If InStr(xlst, "(") = 0 Then fst = Trim(xlst) Else If Lang_code = "04" Then fst = Mid(xlst, InStr(xlst, "(") + 1, InStr(xlst, ")") - InStr(xlst, "(") - 1) Else fst = Mid(xlst, 1, InStr(xlst, "(") - 1)
-            Print(1, "<td align=center>" & fst & "</td>")
-        Next
-        PrintLine(1, "</tr>")
-        For Each ffname As String In fnames
-            Dim mfile As Object = fso.Getfileinfo(ffname)
-            If LCase(mfile.extension) = ".jpg" Or LCase(mfile.extension) = ".gif" Or LCase(mfile.extension) = ".tif" Or LCase(mfile.extension) = ".png" Then
-                Dim Metadatas As Object = Jpeg.OpenInfo(ffname)
-                Dim OriginWidth As Integer = 0
-                Dim OriginHeight As Integer = 0
-                ' The EXIF pixel size is used when both values are present. Otherwise, or when
-                ' either value is zero, the image itself is opened to read its size.
-                If Trim(CStr(Metadatas("PixelXDimension").value)) <> "" And Trim(CStr(Metadatas("PixelYDimension").value)) <> "" Then
-                    OriginWidth = Metadatas("PixelXDimension").value
-                    OriginHeight = Metadatas("PixelYDimension").value
-                End If
-                If OriginWidth = 0 Or OriginHeight = 0 Then
-                    Jpeg.open(ffname)
-                    OriginWidth = Jpeg.OriginalWidth
-                    OriginHeight = Jpeg.OriginalHeight
-                End If
-                ' The thumbnail is scaled to a height of 120 px while keeping the aspect ratio.
-                ' For example, 4000x3000 becomes 160 px wide.
-                OriginWidth = Int(120 * OriginWidth / OriginHeight)
-                PrintLine(1, "<tr><td>" & HtmlText(Trim(Mid(mfile.fullname, InStrRev(mfile.fullname, IO.Path.DirectorySeparatorChar) + 1))) & "<br>")
-                ' The src is the bare file name, so the thumbnails resolve only when the page sits
-                ' in the same folder as the images.
-                PrintLine(1, "<img src='" & HtmlText(Trim(Mid(mfile.fullname, InStrRev(mfile.fullname, IO.Path.DirectorySeparatorChar) + 1))) & "' width=" & OriginWidth & " height=120px border=0></td>")
-                For Each xlst In CheckedListBox1.CheckedItems
-                    If xlst = "FileSize(大小)" Then
-                        fst = Metadatas("PixelXDimension").value & "x" & Metadatas("PixelYDimension").value & " " & Math.Round(mfile.length / 1000, 0) & "K"
-                    ElseIf xlst = "FNumber(光圈)" Then
-                        Dim FNumber As Double = 0.0
-                        ' The aperture is rounded to one decimal. A missing value prints as 0.
-                        If Trim(CStr(Metadatas("FNumber").value)) <> "" Then FNumber = Math.Round(CDbl(Metadatas("FNumber").value), 1)
-                        fst = CStr(FNumber)
-                    ElseIf xlst = "ExposureTime(快門)" Then
-                        Dim Ctmp As String
-                        Dim ExposureTime As Double = 0.0
-                        Ctmp = Trim(Metadatas("ExposureTime").value)
-                        If Ctmp <> "" Then
-                            ExposureTime = Metadatas("ExposureTime").value
-                            ' An exposure under one second is shown as a reciprocal: 0.004 becomes
-                            ' "1/250s". One second or longer keeps the raw text with "s" appended.
-                            If ExposureTime < 1 And ExposureTime <> 0 Then
-                                ExposureTime = Math.Round(1 / ExposureTime, 0)
-                                Ctmp = "1/" & CStr(ExposureTime) & "s"
-                            Else
-                                Ctmp = Ctmp & "s"
-                            End If
-                        End If
-                        fst = Ctmp
-                    ElseIf InStr(xlst, "(") = 0 Then
-                        fst = Metadatas(Trim(xlst)).value
-                    Else
-                        ' The metadata key is the item text before "(". For example,
-                        ' "WinSubject(主旨)" reads "WinSubject".
-                        fst = Metadatas(Mid(xlst, 1, InStr(xlst, "(") - 1)).value
-                    End If
-                    ' Quotes are doubled, and a value holding a quote or comma is wrapped in
-                    ' quotes. HtmlText then turns those quotes into &quot;.
-                    If InStr(fst, Chr(34)) <> 0 Then fst = Replace(fst, Chr(34), Chr(34) & Chr(34))
-                    If InStr(fst, Chr(34)) <> 0 Or InStr(fst, ",") <> 0 Then fst = Chr(34) & fst & Chr(34)
-                    ' Camera property cells end with &nbsp;, while catalogue cells do not. An
-                    ' empty value gives a cell holding only &nbsp;, which keeps the column
-                    ' aligned.
-                    If Trim(fst) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(fst)) + "&nbsp;</td>")
-                Next
-                Dim xml, List As Object
-                xml = CreateObject("MSXML2.DOMDocument")
-                xml.async = False
-                xml.resolveExternals = False
-                xml.setProperty("ServerHTTPRequest", True)
-                Dim jpgxml As Object
-                Dim xData1, xData2 As Object
-                ' Two sidecar files are possible. One is "<name>.<ext>.meta" with
-                ' /PhotographData/Field elements. The other is "<name>.xml" with /axm/table/column
-                ' elements.
-                jpgxml = Trim(Mid(mfile.fullname, 1, InStrRev(mfile.fullname, ".") - 1)) & ".xml"
-                List = mfile.fullname + ".meta"
-                xData1 = ""
-                xData2 = ""
-                ' The .meta file has priority. xData2 = "Y" marks that it loaded, and then the
-                ' .xml file is not read.
-                If xml.Load(List) Then
-                    xData2 = "Y"
-                    For Each xlst In CheckedListBox2.CheckedItems
-                        xData1 = ""
-                        ' Each list item is mapped to a fixed Field id. All matching non-blank
-                        ' nodes are trimmed and joined with no separator. An item with no mapping
-                        ' gives an empty cell.
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "event" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Event']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "description" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Description']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "people" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='PersonName']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "start_date" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "end_date" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Even End Date']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "location_tzuchi" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Tzu Chi Offices']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "location" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "location_other" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "keyword" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Keywords']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "image_subject" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='By Region']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "photographer" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "provider" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        If Mid(xlst, 1, InStr(xlst, "(") - 1) = "remark" Then
-                            For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Notes']")
-                                If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
-                            Next
-                        End If
-                        fst = CStr(xData1)
-                        If InStr(fst, Chr(34)) <> 0 Then fst = Replace(fst, Chr(34), Chr(34) & Chr(34))
-                        If InStr(fst, Chr(34)) <> 0 Or InStr(fst, ",") <> 0 Then fst = Chr(34) & fst & Chr(34)
-                        If Trim(fst) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(fst)) + "</td>")
-                    Next
-                End If
-                Dim xData As Object
-                xData = ""
-                If xData2 <> "Y" And xml.Load(jpgxml) Then
-                    For Each xlst In CheckedListBox2.CheckedItems
-                        xData = ""
-                        ' In the .xml file the column name is the item text before "(". For
-                        ' example, "start_date(事件日期_起)" selects column[@name='start_date'].
-                        For Each item3 In xml.selectNodes("/axm/table/column[@name='" & Mid(xlst, 1, InStr(xlst, "(") - 1) & "']")
-                            If Trim(item3.Text) <> "" Then xData = xData & Trim(item3.Text)
-                        Next
-                        fst = CStr(xData)
-                        If InStr(fst, Chr(34)) <> 0 Then fst = Replace(fst, Chr(34), Chr(34) & Chr(34))
-                        If InStr(fst, Chr(34)) <> 0 Or InStr(fst, ",") <> 0 Then fst = Chr(34) & fst & Chr(34)
-                        If Trim(fst) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(fst)) + "</td>")
-                    Next
-                End If
+        Try
+            PrintLine(1, "<table  BORDER=1 CELLSPACING=0 CELLPADDING=1 >")
+            If Lang_code = "04" Then
+                Print(1, "<tr><td align=center>檔案名稱</td>")
             End If
+            If Lang_code = "04s" Then
+                Print(1, "<tr><td align=center>文件名</td>")
+            End If
+            If Lang_code <> "04" And Lang_code <> "04s" Then
+                Print(1, "<tr><td align=center>Filename</td>")
+            End If
+            Dim xlst As String
+            Dim fst As String
+            For Each xlst In CheckedListBox1.CheckedItems
+                fst = Trim(xlst)
+                ' For "04", the header shows the text inside the parentheses. For "WinTitle(標題)" that
+                ' is "標題". Every other language shows the prefix, "WinTitle", including "04s".
+                If InStr(xlst, "(") = 0 Then fst = Trim(xlst) Else If Lang_code = "04" Then fst = Mid(xlst, InStr(xlst, "(") + 1, InStr(xlst, ")") - InStr(xlst, "(") - 1) Else fst = Mid(xlst, 1, InStr(xlst, "(") - 1)
+                Print(1, "<td align=center>" & fst & "</td>")
+            Next
+            For Each xlst In CheckedListBox2.CheckedItems
+                fst = Trim(xlst)
+                If InStr(xlst, "(") = 0 Then fst = Trim(xlst) Else If Lang_code = "04" Then fst = Mid(xlst, InStr(xlst, "(") + 1, InStr(xlst, ")") - InStr(xlst, "(") - 1) Else fst = Mid(xlst, 1, InStr(xlst, "(") - 1)
+                Print(1, "<td align=center>" & fst & "</td>")
+            Next
             PrintLine(1, "</tr>")
-        Next
-        Print(1, "</table>")
-        FileClose(1)
+            For Each ffname As String In fnames
+                Dim mfile As Object = fso.Getfileinfo(ffname)
+                If LCase(mfile.extension) = ".jpg" Or LCase(mfile.extension) = ".gif" Or LCase(mfile.extension) = ".tif" Or LCase(mfile.extension) = ".png" Then
+                    Dim Metadatas As Object = Jpeg.OpenInfo(ffname)
+                    Dim OriginWidth As Integer = 0
+                    Dim OriginHeight As Integer = 0
+                    ' The EXIF pixel size is used when both values are present. Otherwise, or when
+                    ' either value is zero, the image itself is opened to read its size.
+                    If Trim(CStr(Metadatas("PixelXDimension").value)) <> "" And Trim(CStr(Metadatas("PixelYDimension").value)) <> "" Then
+                        OriginWidth = Metadatas("PixelXDimension").value
+                        OriginHeight = Metadatas("PixelYDimension").value
+                    End If
+                    If OriginWidth = 0 Or OriginHeight = 0 Then
+                        Jpeg.open(ffname)
+                        OriginWidth = Jpeg.OriginalWidth
+                        OriginHeight = Jpeg.OriginalHeight
+                    End If
+                    ' The thumbnail is scaled to a height of 120 px while keeping the aspect ratio.
+                    ' For example, 4000x3000 becomes 160 px wide.
+                    OriginWidth = Int(120 * OriginWidth / OriginHeight)
+                    PrintLine(1, "<tr><td>" & HtmlText(Trim(Mid(mfile.fullname, InStrRev(mfile.fullname, IO.Path.DirectorySeparatorChar) + 1))) & "<br>")
+                    ' The src is the bare file name, so the thumbnails resolve only when the page sits
+                    ' in the same folder as the images.
+                    PrintLine(1, "<img src='" & HtmlText(Trim(Mid(mfile.fullname, InStrRev(mfile.fullname, IO.Path.DirectorySeparatorChar) + 1))) & "' width=" & OriginWidth & " height=120px border=0></td>")
+                    For Each xlst In CheckedListBox1.CheckedItems
+                        If xlst = "FileSize(大小)" Then
+                            fst = Metadatas("PixelXDimension").value & "x" & Metadatas("PixelYDimension").value & " " & Math.Round(mfile.length / 1000, 0) & "K"
+                        ElseIf xlst = "FNumber(光圈)" Then
+                            Dim FNumber As Double = 0.0
+                            ' The aperture is rounded to one decimal. A missing value prints as 0.
+                            If Trim(CStr(Metadatas("FNumber").value)) <> "" Then FNumber = Math.Round(CDbl(Metadatas("FNumber").value), 1)
+                            fst = CStr(FNumber)
+                        ElseIf xlst = "ExposureTime(快門)" Then
+                            Dim Ctmp As String
+                            Dim ExposureTime As Double = 0.0
+                            Ctmp = Trim(Metadatas("ExposureTime").value)
+                            If Ctmp <> "" Then
+                                ExposureTime = Metadatas("ExposureTime").value
+                                ' An exposure under one second is shown as a reciprocal: 0.004 becomes
+                                ' "1/250s". One second or longer keeps the raw text with "s" appended.
+                                If ExposureTime < 1 And ExposureTime <> 0 Then
+                                    ExposureTime = Math.Round(1 / ExposureTime, 0)
+                                    Ctmp = "1/" & CStr(ExposureTime) & "s"
+                                Else
+                                    Ctmp = Ctmp & "s"
+                                End If
+                            End If
+                            fst = Ctmp
+                        ElseIf InStr(xlst, "(") = 0 Then
+                            fst = Metadatas(Trim(xlst)).value
+                        Else
+                            ' The metadata key is the item text before "(". For example,
+                            ' "WinSubject(主旨)" reads "WinSubject".
+                            fst = Metadatas(Mid(xlst, 1, InStr(xlst, "(") - 1)).value
+                        End If
+                        ' Quotes are doubled, and a value holding a quote or comma is wrapped in
+                        ' quotes. HtmlText then turns those quotes into &quot;.
+                        If InStr(fst, Chr(34)) <> 0 Then fst = Replace(fst, Chr(34), Chr(34) & Chr(34))
+                        If InStr(fst, Chr(34)) <> 0 Or InStr(fst, ",") <> 0 Then fst = Chr(34) & fst & Chr(34)
+                        ' Camera property cells end with &nbsp;, while catalogue cells do not. An
+                        ' empty value gives a cell holding only &nbsp;, which keeps the column
+                        ' aligned.
+                        If Trim(fst) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(fst)) + "&nbsp;</td>")
+                    Next
+                    Dim xml, List As Object
+                    xml = CreateObject("MSXML2.DOMDocument")
+                    xml.async = False
+                    xml.resolveExternals = False
+                    xml.setProperty("ServerHTTPRequest", True)
+                    Dim jpgxml As Object
+                    Dim xData1, xData2 As Object
+                    ' Two sidecar files are possible. One is "<name>.<ext>.meta" with
+                    ' /PhotographData/Field elements. The other is "<name>.xml" with /axm/table/column
+                    ' elements.
+                    jpgxml = Trim(Mid(mfile.fullname, 1, InStrRev(mfile.fullname, ".") - 1)) & ".xml"
+                    List = mfile.fullname + ".meta"
+                    xData1 = ""
+                    xData2 = ""
+                    ' The .meta file has priority. xData2 = "Y" marks that it loaded, and then the
+                    ' .xml file is not read.
+                    If xml.Load(List) Then
+                        xData2 = "Y"
+                        For Each xlst In CheckedListBox2.CheckedItems
+                            xData1 = ""
+                            ' Each list item is mapped to a fixed Field id. All matching non-blank
+                            ' nodes are trimmed and joined with no separator. An item with no mapping
+                            ' gives an empty cell.
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "event" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Event']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "description" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Description']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "people" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='PersonName']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "start_date" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "end_date" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Even End Date']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "location_tzuchi" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Tzu Chi Offices']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "location" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "location_other" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "keyword" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Keywords']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "image_subject" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='By Region']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "photographer" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "provider" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "remark" Then
+                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Notes']")
+                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                                Next
+                            End If
+                            fst = CStr(xData1)
+                            If InStr(fst, Chr(34)) <> 0 Then fst = Replace(fst, Chr(34), Chr(34) & Chr(34))
+                            If InStr(fst, Chr(34)) <> 0 Or InStr(fst, ",") <> 0 Then fst = Chr(34) & fst & Chr(34)
+                            If Trim(fst) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(fst)) + "</td>")
+                        Next
+                    End If
+                    Dim xData As Object
+                    xData = ""
+                    If xData2 <> "Y" And xml.Load(jpgxml) Then
+                        For Each xlst In CheckedListBox2.CheckedItems
+                            xData = ""
+                            ' In the .xml file the column name is the item text before "(". For
+                            ' example, "start_date(事件日期_起)" selects column[@name='start_date'].
+                            For Each item3 In xml.selectNodes("/axm/table/column[@name='" & Mid(xlst, 1, InStr(xlst, "(") - 1) & "']")
+                                If Trim(item3.Text) <> "" Then xData = xData & Trim(item3.Text)
+                            Next
+                            fst = CStr(xData)
+                            If InStr(fst, Chr(34)) <> 0 Then fst = Replace(fst, Chr(34), Chr(34) & Chr(34))
+                            If InStr(fst, Chr(34)) <> 0 Or InStr(fst, ",") <> 0 Then fst = Chr(34) & fst & Chr(34)
+                            If Trim(fst) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(fst)) + "</td>")
+                        Next
+                    End If
+                End If
+                PrintLine(1, "</tr>")
+            Next
+            Print(1, "</table>")
+        Finally
+            FileClose(1)
+        End Try
         ' The page is opened with the system's default handler for .htm, and the form then closes.
         Process.Start(xPath & IO.Path.DirectorySeparatorChar & fname & ".htm")
         Me.Close()

@@ -204,7 +204,7 @@ Partial Public Class Form7
 
                 Dim strTest
                 strTest = TextBox19.Text & vbCrLf & TextBox20.Text
-                If Trim(strTest) <> "" Then
+                If Trim(TextBox19.Text & TextBox20.Text) <> "" Then
                     wdApp.ActiveWindow.ActivePane.Selection.InsertAfter(strTest)
                     With wdApp.Selection.ParagraphFormat
                         .Alignment = Word.WdParagraphAlignment.wdAlignParagraphLeft
@@ -249,7 +249,7 @@ Partial Public Class Form7
                 wdApp.ActiveWindow.View.SeekView = Word.WdSeekView.wdSeekPrimaryHeader
                 Dim strTest
                 strTest = TextBox19.Text & vbCrLf & TextBox20.Text
-                If Trim(strTest) <> "" Then
+                If Trim(TextBox19.Text & TextBox20.Text) <> "" Then
                     wdApp.ActiveWindow.ActivePane.Selection.InsertAfter(strTest)
                     With wdApp.Selection.ParagraphFormat
                         .Alignment = Word.WdParagraphAlignment.wdAlignParagraphLeft
@@ -276,7 +276,7 @@ Partial Public Class Form7
             If ComboBox6.Text = "北區" Then
                 Dim strTest
                 strTest = TextBox19.Text & vbCrLf & TextBox20.Text
-                If Trim(strTest) <> "" Or CheckBox3.Checked = True Then
+                If Trim(TextBox19.Text & TextBox20.Text) <> "" Or CheckBox3.Checked = True Then
                     wdApp.ActiveWindow.View.Type = Word.WdViewType.wdOutlineView
                     wdApp.ActiveWindow.View.SeekView = Word.WdSeekView.wdSeekPrimaryHeader
                     ' CheckBox3 replaces the header text with that folder name.
@@ -873,9 +873,10 @@ Partial Public Class Form7
             End If
 
             ' A borderless, unfilled text box of the caption width is placed at the top margin
-            ' plus the header distance. Its height is TextBox3 in centimetres.
+            ' plus the header distance. Its height is TextBox3 in centimetres, or 9.8 when that is
+            ' not a number.
             With wdDoc.Shapes.AddTextbox(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, (wdDoc.PageSetup.PageWidth - _
-                tmpWidth) / 2 - ImgMaxCols, wdDoc.PageSetup.TopMargin + wdDoc.PageSetup.HeaderDistance, tmpWidth + 2 * ImgMaxCols, wdApp.CentimetersToPoints(Val(TextBox3.Text)))
+                tmpWidth) / 2 - ImgMaxCols, wdDoc.PageSetup.TopMargin + wdDoc.PageSetup.HeaderDistance, tmpWidth + 2 * ImgMaxCols, wdApp.CentimetersToPoints(IIf(IsNumeric(TextBox3.Text), Val(TextBox3.Text), 9.8)))
                 .Select()
             End With
             wdApp.Selection.Range.Select()
@@ -898,6 +899,8 @@ Partial Public Class Form7
         lineIdx = 0
         strNewPage = "Y"
         For Each fname In arrfile
+            ' An empty explorer selection leaves one empty slot, which names no photo.
+            If fname = "" Then Continue For
             Dim imgFile
             imgFile = FileSystemObject1.Getfileinfo(fname)
             If LCase(imgFile.extension) = ".jpeg" Or LCase(imgFile.extension) = ".jpg" Or LCase(imgFile.extension) = ".gif" _
@@ -921,6 +924,7 @@ Partial Public Class Form7
                         sasplugin.Width = imgW * wArray(0) / imgH
                     End If
                 End If
+                sasplugin.Quality = Val(ComboBox5.Text)
 
                 If Trim(imgexif("Orientation").value) = "8" Then
                     sasplugin.RotateL()

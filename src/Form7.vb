@@ -313,8 +313,7 @@ Partial Public Class Form7
             Me.CheckedListBox2.Items.Item(12) = "remark(备注)"
         End If
         ' Runs last for every code other than "04" and "04s", so these English captions are the
-        ' ones shown. They differ from the first English block in Label1, Label3, Label4, Label7
-        ' and Label19. For example, table size is given in px here but in cm there.
+        ' ones shown. They differ from the first English block in Label1, Label7 and Label19.
         If Lang_code <> "04" And Lang_code <> "04s" Then
             Me.Text = "Image Properties Export to Photo Album"
             Me.Button1.Text = "Image Properties Export to Album"
@@ -333,9 +332,8 @@ Partial Public Class Form7
             Me.CheckBox8.Text = "No.[A-Za-Z0-9]"
             Me.Label6.Text = "BreakNextPage Count"
             Me.Label2.Text = "New Document"
-            ' The unit here is px, while both Chinese captions for the same control say cm.
-            Me.Label3.Text = "Table Width(px)"
-            Me.Label4.Text = "Table Height(px)"
+            Me.Label3.Text = "Table Width(cm)"
+            Me.Label4.Text = "Table Height(cm)"
             Me.Label5.Text = "Table Spacing(line)"
             Me.Label7.Text = "Text Box Height(px)"
             Me.Label8.Text = "Page Layout Margins"

@@ -8,8 +8,7 @@ Public Class Form5
         Dim winfold As String = ""
         Dim winfold2 As String = ""
         Dim winfold3 As String = ""
-        ' Starts with one empty element, and ReDim Preserve grows it one slot per file. With no
-        ' viewer selection it keeps that single empty entry.
+        ' Starts with one empty element, and ReDim Preserve grows it one slot per file.
         Dim sPath_Filename(0) As String
         Dim i_item As Integer = 0
 
@@ -45,6 +44,13 @@ Public Class Form5
                 sPath_Filename(i_item) = ExplorerStyleViewer.dtvwDirectoryPath + IO.Path.DirectorySeparatorChar + current_selection.Text
                 i_item = i_item + 1
             Next
+            ' With nothing selected there is nothing to export, and no file is written.
+            If i_item = 0 Then
+                If Lang_code = "04" Then MsgBox("未選取圖像資料", MsgBoxStyle.Information, "訊息")
+                If Lang_code = "04s" Then MsgBox("未选取图片资料", MsgBoxStyle.Information, "讯息")
+                If Lang_code <> "04" And Lang_code <> "04s" Then MsgBox("Image File is not selected", MsgBoxStyle.Information, "Message")
+                Exit Sub
+            End If
             ' The trailing backslash lets the same trimming yield the directory itself:
             ' D:\Archive\Event gives D:\Archive\Event\Event.txt.
             winfold = ExplorerStyleViewer.dtvwDirectoryPath + IO.Path.DirectorySeparatorChar
@@ -60,286 +66,289 @@ Public Class Form5
         ' Output mode replaces any existing file of that name. Print writes without ending the
         ' line, and PrintLine ends each row.
         FileOpen(1, winfold2 + IO.Path.DirectorySeparatorChar + winfold3 + ".txt", OpenMode.Output)
+        Try
 
-        If Lang_code = "04" Then Print(1, "檔案名稱")
-        If Lang_code = "04s" Then Print(1, "文件名")
-        If Lang_code <> "04" And Lang_code <> "04s" Then Print(1, "Filename")
+            If Lang_code = "04" Then Print(1, "檔案名稱")
+            If Lang_code = "04s" Then Print(1, "文件名")
+            If Lang_code <> "04" And Lang_code <> "04s" Then Print(1, "Filename")
 
-        Dim sText As String
+            Dim sText As String
 
-        ' For "04" the header label is the text inside the parentheses, otherwise the text before
-        ' "(". For example, "FNumber(光圈)" gives 光圈 or FNumber. Items without "(" are trimmed.
-        ' Header and data rows both follow CheckedItems order, so the columns line up.
-        For Each value As String In CheckedListBox1.CheckedItems
+            ' For "04" the header label is the text inside the parentheses, otherwise the text before
+            ' "(". For example, "FNumber(光圈)" gives 光圈 or FNumber. Items without "(" are trimmed.
+            ' Header and data rows both follow CheckedItems order, so the columns line up.
+            For Each value As String In CheckedListBox1.CheckedItems
 
-            sText = Trim(value)
-            If InStr(value, "(") = 0 Then
                 sText = Trim(value)
-            Else
-                If Lang_code = "04" Then
-                    sText = Mid(value, InStr(value, "(") + 1, InStr(value, ")") - InStr(value, "(") - 1)
+                If InStr(value, "(") = 0 Then
+                    sText = Trim(value)
                 Else
-                    sText = Mid(value, 1, InStr(value, "(") - 1)
-                End If
-            End If
-            Print(1, "," + sText)
-        Next
-
-        For Each value As String In CheckedListBox2.CheckedItems
-
-            sText = Trim(value)
-            If InStr(value, "(") = 0 Then
-                sText = Trim(value)
-            Else
-                If Lang_code = "04" Then
-                    sText = Mid(value, InStr(value, "(") + 1, InStr(value, ")") - InStr(value, "(") - 1)
-                Else
-                    sText = Mid(value, 1, InStr(value, "(") - 1)
-                End If
-            End If
-
-            Print(1, "," + sText)
-        Next
-
-        PrintLine(1)
-        Dim linespace As Object
-
-        For Each current_selection As String In sPath_Filename
-
-            Dim File As Object
-            Dim meta As Object
-            Dim meta1 As String
-            Dim meta2 As Object
-            Dim metaFilename As Object
-            Dim meta3 As Object
-            Dim meta3s As Object
-            Dim metaFilename1 As Object
-            Dim nodeItem As Object
-
-            File = winFILE.Getfileinfo(current_selection)
-
-            ' Other extensions write nothing here, leaving only the empty row from PrintLine
-            ' below.
-            If LCase(File.extension) = ".jpg" Or LCase(File.extension) = ".gif" Or LCase(File.extension) = ".tif" Or LCase(File.extension) = ".png" Then
-
-                meta2 = oASPJPEG.OpenInfo(current_selection)
-                Print(1, Trim(Mid(File.fullname, InStrRev(File.fullname, IO.Path.DirectorySeparatorChar) + 1)))
-
-                For Each value As String In CheckedListBox1.CheckedItems
-                    ' These branches compare the whole item text, so each string must equal the
-                    ' one set in Form5_Load for the active language. Any other item falls through
-                    ' to a tag lookup by name.
-                    If value = "FileSize(大小)" Then
-                        ' Builds the size column, e.g. 4000 by 3000 pixels and 2,457,300 bytes
-                        ' give "4000x3000 2457K". The divisor is 1000, not 1024.
-                        meta1 = meta2("PixelXDimension").value & "x" & meta2("PixelYDimension").value & " " & Math.Round(File.length / 1000, 0) & "K"
-                    ElseIf value = "FNumber(光圈)" Then
-                        Dim meta3Fnum As Double = 0
-                        If Trim(meta2("FNumber").value) <> "" Then
-                            ' Rounded to one decimal, e.g. 2.8000 gives 2.8. An empty tag gives 0.
-                            meta3Fnum = Math.Round(CDbl(meta2("FNumber").value), 1)
-                        End If
-                        meta1 = meta3Fnum
-                    ElseIf value = "ExposureTime(快門)" Then
-                        Dim meta3exptime As String
-                        Dim meta3exptime_value As Double = 0
-                        meta3exptime = Trim(meta2("ExposureTime").value)
-                        If meta3exptime <> "" Then
-                            meta3exptime_value = meta2("ExposureTime").value
-                            ' Times under one second become a reciprocal, e.g. 0.008 gives 1/125s.
-                            ' Zero is kept out of the division and, like values of 1 or more,
-                            ' keeps its raw text plus "s", e.g. "2" gives "2s".
-                            If meta3exptime_value < 1 And meta3exptime_value <> 0 Then
-                                meta3exptime_value = Math.Round(1 / meta3exptime_value, 0)
-                                meta3exptime = "1/" & CStr(meta3exptime_value) & "s"
-                            Else
-                                meta3exptime = meta3exptime & "s"
-                            End If
-
-                        End If
-                        meta1 = meta3exptime
-
-                    ElseIf InStr(value, "(") = 0 Then
-                        ' The tag name is the item text before "(" or the trimmed item, so list
-                        ' items must be spelled as AspJpeg tag names.
-                        meta1 = meta2(Trim(value)).value
+                    If Lang_code = "04" Then
+                        sText = Mid(value, InStr(value, "(") + 1, InStr(value, ")") - InStr(value, "(") - 1)
                     Else
-                        meta1 = meta2(Mid(value, 1, InStr(value, "(") - 1)).value
+                        sText = Mid(value, 1, InStr(value, "(") - 1)
+                    End If
+                End If
+                Print(1, "," + sText)
+            Next
+
+            For Each value As String In CheckedListBox2.CheckedItems
+
+                sText = Trim(value)
+                If InStr(value, "(") = 0 Then
+                    sText = Trim(value)
+                Else
+                    If Lang_code = "04" Then
+                        sText = Mid(value, InStr(value, "(") + 1, InStr(value, ")") - InStr(value, "(") - 1)
+                    Else
+                        sText = Mid(value, 1, InStr(value, "(") - 1)
+                    End If
+                End If
+
+                Print(1, "," + sText)
+            Next
+
+            PrintLine(1)
+            Dim linespace As Object
+
+            For Each current_selection As String In sPath_Filename
+
+                Dim File As Object
+                Dim meta As Object
+                Dim meta1 As String
+                Dim meta2 As Object
+                Dim metaFilename As Object
+                Dim meta3 As Object
+                Dim meta3s As Object
+                Dim metaFilename1 As Object
+                Dim nodeItem As Object
+
+                File = winFILE.Getfileinfo(current_selection)
+
+                ' Other extensions write nothing here, leaving only the empty row from PrintLine
+                ' below.
+                If LCase(File.extension) = ".jpg" Or LCase(File.extension) = ".gif" Or LCase(File.extension) = ".tif" Or LCase(File.extension) = ".png" Then
+
+                    meta2 = oASPJPEG.OpenInfo(current_selection)
+                    Print(1, Trim(Mid(File.fullname, InStrRev(File.fullname, IO.Path.DirectorySeparatorChar) + 1)))
+
+                    For Each value As String In CheckedListBox1.CheckedItems
+                        ' These branches compare the whole item text, so each string must equal the
+                        ' one set in Form5_Load for the active language. Any other item falls through
+                        ' to a tag lookup by name.
+                        If value = "FileSize(大小)" Then
+                            ' Builds the size column, e.g. 4000 by 3000 pixels and 2,457,300 bytes
+                            ' give "4000x3000 2457K". The divisor is 1000, not 1024.
+                            meta1 = meta2("PixelXDimension").value & "x" & meta2("PixelYDimension").value & " " & Math.Round(File.length / 1000, 0) & "K"
+                        ElseIf value = "FNumber(光圈)" Then
+                            Dim meta3Fnum As Double = 0
+                            If Trim(meta2("FNumber").value) <> "" Then
+                                ' Rounded to one decimal, e.g. 2.8000 gives 2.8. An empty tag gives 0.
+                                meta3Fnum = Math.Round(CDbl(meta2("FNumber").value), 1)
+                            End If
+                            meta1 = meta3Fnum
+                        ElseIf value = "ExposureTime(快門)" Or value = "ExposureTime(快门)" Then
+                            Dim meta3exptime As String
+                            Dim meta3exptime_value As Double = 0
+                            meta3exptime = Trim(meta2("ExposureTime").value)
+                            If meta3exptime <> "" Then
+                                meta3exptime_value = meta2("ExposureTime").value
+                                ' Times under one second become a reciprocal, e.g. 0.008 gives 1/125s.
+                                ' Zero is kept out of the division and, like values of 1 or more,
+                                ' keeps its raw text plus "s", e.g. "2" gives "2s".
+                                If meta3exptime_value < 1 And meta3exptime_value <> 0 Then
+                                    meta3exptime_value = Math.Round(1 / meta3exptime_value, 0)
+                                    meta3exptime = "1/" & CStr(meta3exptime_value) & "s"
+                                Else
+                                    meta3exptime = meta3exptime & "s"
+                                End If
+
+                            End If
+                            meta1 = meta3exptime
+
+                        ElseIf InStr(value, "(") = 0 Then
+                            ' The tag name is the item text before "(" or the trimmed item, so list
+                            ' items must be spelled as AspJpeg tag names.
+                            meta1 = meta2(Trim(value)).value
+                        Else
+                            meta1 = meta2(Mid(value, 1, InStr(value, "(") - 1)).value
+                        End If
+
+                        ' Quotes are doubled before the wrap test, so a value with a quote is both
+                        ' escaped and wrapped. Reversing the two steps would double the wrapping
+                        ' quotes. Example: 5" print, a becomes "5"" print, a".
+                        If InStr(meta1, """") <> 0 Then meta1 = Replace(meta1, """", """""")
+                        If InStr(meta1, """") <> 0 Or InStr(meta1, ",") <> 0 Then meta1 = """" & meta1 & """"
+
+                        Print(1, "," + meta1)
+                    Next
+
+                    ' async False makes Load block and return whether the file parsed, which the If
+                    ' tests below rely on.
+                    meta3 = CreateObject("MSXML2.DOMDocument")
+                    meta3.async = False
+                    meta3.resolveExternals = False
+                    meta3.setProperty("ServerHTTPRequest", True)
+                    ' Each image has two possible caption sidecars. For D:\x\a.jpg the .meta file is
+                    ' D:\x\a.jpg.meta, which is read first, and the .xml file is D:\x\a.xml, which is
+                    ' the fallback.
+                    metaFilename = Trim(Mid(File.fullname, 1, InStrRev(File.fullname, ".") - 1)) + ".xml"
+                    metaFilename1 = File.fullname + ".meta"
+                    linespace = ""
+                    meta = ""
+                    If meta3.Load(metaFilename1) Then
+
+                        ' Marks that the .meta sidecar loaded, so the .xml block below is skipped. It
+                        ' is reset to "" for every image above.
+                        linespace = "Y"
+                        For Each value As String In CheckedListBox2.CheckedItems
+                            meta = ""
+                            ' Every CheckedListBox2 item must contain "(". With none, InStr returns 0,
+                            ' the length passed to Mid becomes -1 and Mid throws.
+                            If Mid(value, 1, InStr(value, "(") - 1) = "event" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Event']")
+                                ' All matching nodes are joined with no separator and blank ones are
+                                ' dropped, e.g. "A" and "B" give "AB". Field ids are matched exactly
+                                ' as written.
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "description" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Description']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "people" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='PersonName']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "start_date" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "end_date" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Even End Date']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "location_solvolia" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='SolvoLia Offices']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "location" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "location_other" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "keyword" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Keywords']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "image_subject" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='By Region']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "photographer" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "provider" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            If Mid(value, 1, InStr(value, "(") - 1) = "remark" Then
+                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Notes']")
+                                For Each nodeItem In meta3s
+                                    If Trim(nodeItem.Text) <> "" Then
+                                        meta = meta & Trim(nodeItem.Text)
+                                    End If
+                                Next
+                            End If
+                            meta1 = meta
+                            If InStr(meta1, """") <> 0 Then meta1 = Replace(meta1, """", """""")
+                            If InStr(meta1, """") <> 0 Or InStr(meta1, ",") <> 0 Then meta1 = """" & meta1 & """"
+                            Print(1, "," + meta1)
+                        Next
                     End If
 
-                    ' Quotes are doubled before the wrap test, so a value with a quote is both
-                    ' escaped and wrapped. Reversing the two steps would double the wrapping
-                    ' quotes. Example: 5" print, a becomes "5"" print, a".
-                    If InStr(meta1, """") <> 0 Then meta1 = Replace(meta1, """", """""")
-                    If InStr(meta1, """") <> 0 Or InStr(meta1, ",") <> 0 Then meta1 = """" & meta1 & """"
-
-                    Print(1, "," + meta1)
-                Next
-
-                ' async False makes Load block and return whether the file parsed, which the If
-                ' tests below rely on.
-                meta3 = CreateObject("MSXML2.DOMDocument")
-                meta3.async = False
-                meta3.resolveExternals = False
-                meta3.setProperty("ServerHTTPRequest", True)
-                ' Each image has two possible caption sidecars. For D:\x\a.jpg the .meta file is
-                ' D:\x\a.jpg.meta, which is read first, and the .xml file is D:\x\a.xml, which is
-                ' the fallback.
-                metaFilename = Trim(Mid(File.fullname, 1, InStrRev(File.fullname, ".") - 1)) + ".xml"
-                metaFilename1 = File.fullname + ".meta"
-                linespace = ""
-                meta = ""
-                If meta3.Load(metaFilename1) Then
-
-                    ' Marks that the .meta sidecar loaded, so the .xml block below is skipped. It
-                    ' is reset to "" for every image above.
-                    linespace = "Y"
-                    For Each value As String In CheckedListBox2.CheckedItems
-                        meta = ""
-                        ' Every CheckedListBox2 item must contain "(". With none, InStr returns 0,
-                        ' the length passed to Mid becomes -1 and Mid throws.
-                        If Mid(value, 1, InStr(value, "(") - 1) = "event" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Event']")
-                            ' All matching nodes are joined with no separator and blank ones are
-                            ' dropped, e.g. "A" and "B" give "AB". Field ids are matched exactly
-                            ' as written.
+                    ' When neither sidecar loads, no caption fields are written and the row has fewer
+                    ' fields than the header.
+                    meta = ""
+                    ' VB And evaluates both sides, so the .xml load is attempted even when the .meta
+                    ' load succeeded. Its fields are written only when the .meta file did not load.
+                    If linespace <> "Y" And meta3.Load(metaFilename) Then
+                        For Each value As String In CheckedListBox2.CheckedItems
+                            meta = ""
+                            ' The column name is the item text before "(", so CheckedListBox2 keys
+                            ' must equal the column names in the .xml sidecar.
+                            meta3s = meta3.selectNodes("/axm/table/column[@name='" + Mid(value, 1, InStr(value, "(") - 1) + "']")
                             For Each nodeItem In meta3s
                                 If Trim(nodeItem.Text) <> "" Then
                                     meta = meta & Trim(nodeItem.Text)
                                 End If
                             Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "description" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Description']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "people" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='PersonName']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "start_date" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "end_date" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Even End Date']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "location_solvolia" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='SolvoLia Offices']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "location" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "location_other" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "keyword" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Keywords']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "image_subject" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='By Region']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "photographer" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "provider" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        If Mid(value, 1, InStr(value, "(") - 1) = "remark" Then
-                            meta3s = meta3.selectNodes("/PhotographData/Field[@id='Notes']")
-                            For Each nodeItem In meta3s
-                                If Trim(nodeItem.Text) <> "" Then
-                                    meta = meta & Trim(nodeItem.Text)
-                                End If
-                            Next
-                        End If
-                        meta1 = meta
-                        If InStr(meta1, """") <> 0 Then meta1 = Replace(meta1, """", """""")
-                        If InStr(meta1, """") <> 0 Or InStr(meta1, ",") <> 0 Then meta1 = """" & meta1 & """"
-                        Print(1, "," + meta1)
-                    Next
-                End If
-
-                ' When neither sidecar loads, no caption fields are written and the row has fewer
-                ' fields than the header.
-                meta = ""
-                ' VB And evaluates both sides, so the .xml load is attempted even when the .meta
-                ' load succeeded. Its fields are written only when the .meta file did not load.
-                If linespace <> "Y" And meta3.Load(metaFilename) Then
-                    For Each value As String In CheckedListBox2.CheckedItems
-                        meta = ""
-                        ' The column name is the item text before "(", so CheckedListBox2 keys
-                        ' must equal the column names in the .xml sidecar.
-                        meta3s = meta3.selectNodes("/axm/table/column[@name='" + Mid(value, 1, InStr(value, "(") - 1) + "']")
-                        For Each nodeItem In meta3s
-                            If Trim(nodeItem.Text) <> "" Then
-                                meta = meta & Trim(nodeItem.Text)
-                            End If
+                            meta1 = meta
+                            If InStr(meta1, """") <> 0 Then meta1 = Replace(meta1, """", """""")
+                            If InStr(meta1, """") <> 0 Or InStr(meta1, ",") <> 0 Then meta1 = """" & meta1 & """"
+                            Print(1, "," + meta1)
                         Next
-                        meta1 = meta
-                        If InStr(meta1, """") <> 0 Then meta1 = Replace(meta1, """", """""")
-                        If InStr(meta1, """") <> 0 Or InStr(meta1, ",") <> 0 Then meta1 = """" & meta1 & """"
-                        Print(1, "," + meta1)
-                    Next
+                    End If
                 End If
-            End If
-            PrintLine(1)
-        Next
-        ' The file is closed before Notepad starts so Notepad reads the complete contents. Shell
-        ' does not wait for Notepad.
-        FileClose(1)
+                PrintLine(1)
+            Next
+        Finally
+            ' The file is closed before Notepad starts so Notepad reads the complete contents. Shell
+            ' does not wait for Notepad.
+            FileClose(1)
+        End Try
         Shell("notepad.exe """ + winfold2 + IO.Path.DirectorySeparatorChar + winfold3 + ".txt""", AppWinStyle.NormalFocus, False)
         Close()
 

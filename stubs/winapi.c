@@ -22,28 +22,29 @@ static int lang_id(void)
 
 int GetSystemDefaultLangID(void) { return lang_id(); }
 
-/* Declared As Long (64 bits) by the caller. */
-long long GetUserDefaultUILanguage(void) { return lang_id(); }
+int GetUserDefaultUILanguage(void) { return lang_id(); }
 
-/* The caller's SHELLEXECUTEINFO, its strings passed as char*. */
+/* The shell's SHELLEXECUTEINFO (ANSI): handles are pointer-sized, strings char*. */
 typedef struct {
-    int cbSize, fMask;
-    char *hwnd, *lpVerb, *lpFile, *lpParameters, *lpDirectory;
-    int nShow, hInstApp;
-    void *lpIDList;
+    unsigned int cbSize, fMask;
+    void *hwnd;
+    char *lpVerb, *lpFile, *lpParameters, *lpDirectory;
+    int nShow;
+    void *hInstApp, *lpIDList;
     char *lpClass;
     void *hkeyClass;
-    int dwHotKey, hIcon;
-    void *hProcess;
+    unsigned int dwHotKey;
+    void *hIcon, *hProcess;
 } SHELLEXECUTEINFO;
 
 /* The "properties" verb stands in for the shell's property sheet: prints the file's path,
-   size and last-modified time. Anything else, or no such file, gives 0. */
+   size and last-modified time. As the shell does, a cbSize other than the structure's own
+   size is refused; that, any other verb, or no such file gives 0. */
 int ShellExecuteEx(SHELLEXECUTEINFO *s)
 {
     struct stat st;
     char when[32];
-    if (!s->lpVerb || strcmp(s->lpVerb, "properties") || !s->lpFile || stat(s->lpFile, &st))
+    if (s->cbSize != sizeof *s || !s->lpVerb || strcmp(s->lpVerb, "properties") || !s->lpFile || stat(s->lpFile, &st))
         return 0;
     strftime(when, sizeof when, "%Y-%m-%d %H:%M:%S", localtime(&st.st_mtime));
     printf("Properties: %s\nSize: %lld bytes\nModified: %s\n", s->lpFile, (long long)st.st_size, when);

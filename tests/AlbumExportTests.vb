@@ -35,6 +35,26 @@ Public Class AlbumExportTests
                       "Word Break 7",
                       "Word TypeText: Rice field" & Chr(11) & "Harvest festival" & Chr(11) & "Farmers at work",
                       "Word TypeText: Date:2023/10/12  No:b  Location:Chishang  Photographer:Wang  "}, steps)
+        Assert.Equal({"Table Width(cm)", "Table Height(cm)"}, {f.Label3.Text, f.Label4.Text})
+    End Sub
+
+    <Fact>
+    Public Sub AlbumOfTheViewersEmptySelectionHoldsTheFirstPhotoOnly()
+        Dim folder = Photos()
+        SelectFiles(folder)
+        Viewer().dtvwDirectoryPath = folder
+        Dim f = ExplorerApp.My.MyProject.Forms.Form7
+        AddHandler f.Shown, Sub() f.TextBox12.Text = Path.Combine(folder, "a.jpg")
+        f.Tag = 0
+        Dim failure As Exception = Nothing
+        Dim out As String
+        Try
+            out = Printed(Sub() failure = PressAndClose(f, f.Button1, Sub() f.ShowDialog()))
+        Finally
+            ExplorerApp.My.MyProject.Forms.Form7 = Nothing
+        End Try
+        Assert.Null(failure)
+        Assert.Single(out.Split({vbLf}, StringSplitOptions.None).Where(Function(l) l.StartsWith("Word Picture")))
     End Sub
 
     <Fact>

@@ -4,6 +4,7 @@ Public Class BrowseTests
     Public Sub FolderListsFilesWithSizeAndExifButNotHiddenOnes()
         Dim folder = Photos()
         File.WriteAllText(Path.Combine(folder, ".hidden"), "x")
+        File.WriteAllText(Path.Combine(folder, "damaged.jpg"), "not a photo")
         Dim items = ShowFolder(folder).Items.Cast(Of ListViewItem)().ToDictionary(Function(i) i.Text)
         Dim photo = items("a.jpg").SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text)
         Dim info As New FileInfo(Path.Combine(folder, "a.jpg"))
@@ -12,6 +13,8 @@ Public Class BrowseTests
         Assert.Equal(New FileInfo(Path.Combine(folder, "notes.txt")).Length.ToString("N0"), text(1).Text)
         Assert.Equal({"", "", "", ""}, {text(2).Text, text(3).Text, text(4).Text, text(5).Text})
         Assert.False(items.ContainsKey(".hidden"))
+        Dim damaged = items("damaged.jpg").SubItems
+        Assert.Equal({"", "", "", ""}, {damaged(2).Text, damaged(3).Text, damaged(4).Text, damaged(5).Text})
     End Sub
 
     <Fact>

@@ -35,4 +35,28 @@ Public Class ExcelExportTests
             v.LanguageStripMenuItem2.PerformClick()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub SimplifiedChineseWritesExposureTimeAsAFraction()
+        Dim v = Viewer()
+        Try
+            v.ChineseSimplifiedToolStripMenuItem.PerformClick()
+            Dim lines = Export(Function(f) f.RadioButton3) ' ExposureTime is L
+            Assert.Contains("Excel L1 = 快门", lines)
+            Assert.Contains(lines, Function(l) l.StartsWith("Excel L") AndAlso l.EndsWith(" = 1/250s"))
+        Finally
+            v.LanguageStripMenuItem2.PerformClick()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NothingSelectedOpensNoExcel()
+        SelectFiles(Photos())
+        ExplorerApp.My.MyProject.Forms.Form1 = Nothing
+        Dim f = ExplorerApp.My.MyProject.Forms.Form1
+        Dim failure As Exception = Nothing
+        Dim steps = Printed(Sub() failure = PressAndClose(f, f.Button1, Sub() Viewer().ExportToExcelToolStripMenuItem.PerformClick()))
+        Assert.Null(failure)
+        Assert.DoesNotContain("Excel", steps)
+    End Sub
 End Class

@@ -89,6 +89,22 @@ Friend Module Program
         Return timer
     End Function
 
+    ''' <summary>
+    ''' Opens the export form through show, presses its button once it is shown and closes it, closing message
+    ''' boxes meanwhile; returns what the press threw.
+    ''' </summary>
+    Friend Function PressAndClose(ByVal form As Form, ByVal button As Button, ByVal show As Action) As Exception
+        Dim failure As Exception = Nothing
+        Using timer = AnswerDialogs()
+            AddHandler form.Shown, Sub(s, e)
+                                       failure = Record.Exception(Sub() button.PerformClick())
+                                       form.Close()
+                                   End Sub
+            show()
+        End Using
+        Return failure
+    End Function
+
     ''' <summary>Clicks the form's Button1 as soon as the form is shown (its dialog would otherwise wait for a user).</summary>
     Friend Sub ClickWhenShown(ByVal form As Form, ByVal button As Button)
         Dim handler As EventHandler = Nothing

@@ -28,6 +28,35 @@ Public Class TextHtmlExportTests
     End Sub
 
     <Fact>
+    Public Sub TextExportWithNothingSelectedWritesNoFile()
+        Dim folder = Photos()
+        SelectFiles(folder)
+        ExplorerApp.My.MyProject.Forms.Form5 = Nothing
+        Dim f = ExplorerApp.My.MyProject.Forms.Form5
+        Assert.Null(PressAndClose(f, f.Button1, Sub() Viewer().ExportToNotePadToolStripMenuItem1.PerformClick()))
+        Assert.False(File.Exists(Path.Combine(folder, "photos.txt")))
+    End Sub
+
+    ''' <summary>The HTML export of the viewer's selection (Tag 0, as the other exports' context menu items set it).</summary>
+    <Fact>
+    Public Sub HtmlExportOfTheViewersSelectionWritesBesideThePhotos()
+        Dim folder = Photos()
+        Viewer().dtvwDirectoryPath = folder
+        Dim export = Function() As Exception
+                         ExplorerApp.My.MyProject.Forms.Form6 = Nothing
+                         Dim f = ExplorerApp.My.MyProject.Forms.Form6
+                         f.Tag = 0
+                         Return PressAndClose(f, f.Button1, Sub() f.ShowDialog())
+                     End Function
+        SelectFiles(folder)
+        Assert.Null(export())
+        Assert.False(File.Exists(Path.Combine(folder, "photos.htm")))
+        SelectFiles(folder, "a.jpg")
+        Assert.IsType(Of ComponentModel.Win32Exception)(export()) ' Debian's Mono cannot open the page
+        Assert.Contains("<img src='a.jpg' width=160 height=120px border=0>", File.ReadAllText(Path.Combine(folder, "photos.htm")))
+    End Sub
+
+    <Fact>
     Public Sub HtmlExportFromToolsMenuWritesFolderHtm()
         Dim folder = Photos()
         ExplorerApp.My.MyProject.Forms.Form6 = Nothing

@@ -20,4 +20,15 @@ Public Class WordExportTests
         Assert.DoesNotContain("Not this one", steps)
         Assert.DoesNotContain("notes.txt", steps)
     End Sub
+
+    <Fact>
+    Public Sub NothingSelectedOpensNoWord()
+        SelectFiles(Photos())
+        ExplorerApp.My.MyProject.Forms.Form3 = Nothing
+        Dim f = ExplorerApp.My.MyProject.Forms.Form3
+        Dim failure As Exception = Nothing
+        Dim steps = Printed(Sub() failure = PressAndClose(f, f.Button1, Sub() Viewer().ExportToWordToolStripMenuItem1.PerformClick()))
+        Assert.Null(failure)
+        Assert.DoesNotContain("Word", steps)
+    End Sub
 End Class
