@@ -42,9 +42,9 @@ Partial Class ExplorerStyleViewer
         Me.人文真善美E平台ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.攝影志工手冊ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.關於3in1圖像管理系統ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.LanguageStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.LanguageStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
-        Me.LanguageStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.LanguageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.EnglishToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ChineseTraditionalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ChineseSimplifiedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SplitContainer1.SuspendLayout()
         Me.ContextMenuStrip1.SuspendLayout()
@@ -119,7 +119,7 @@ Partial Class ExplorerStyleViewer
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.fileToolStripMenuItem, Me.HelpToolStripMenuItem, Me.LanguageStripMenuItem1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.fileToolStripMenuItem, Me.HelpToolStripMenuItem, Me.LanguageToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(688, 24)
@@ -210,25 +210,25 @@ Partial Class ExplorerStyleViewer
         Me.關於3in1圖像管理系統ToolStripMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.關於3in1圖像管理系統ToolStripMenuItem.Text = "關於3in1圖像管理系統"
         '
-        'LanguageStripMenuItem1
+        'LanguageToolStripMenuItem
         '
-        Me.LanguageStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LanguageStripMenuItem2, Me.LanguageStripMenuItem3, Me.ChineseSimplifiedToolStripMenuItem})
-        Me.LanguageStripMenuItem1.Name = "LanguageStripMenuItem1"
-        Me.LanguageStripMenuItem1.Size = New System.Drawing.Size(58, 20)
-        Me.LanguageStripMenuItem1.Text = "語言(&L)"
+        Me.LanguageToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EnglishToolStripMenuItem, Me.ChineseTraditionalToolStripMenuItem, Me.ChineseSimplifiedToolStripMenuItem})
+        Me.LanguageToolStripMenuItem.Name = "LanguageToolStripMenuItem"
+        Me.LanguageToolStripMenuItem.Size = New System.Drawing.Size(58, 20)
+        Me.LanguageToolStripMenuItem.Text = "語言(&L)"
         '
-        'LanguageStripMenuItem2
+        'EnglishToolStripMenuItem
         '
-        Me.LanguageStripMenuItem2.MergeAction = System.Windows.Forms.MergeAction.Replace
-        Me.LanguageStripMenuItem2.Name = "LanguageStripMenuItem2"
-        Me.LanguageStripMenuItem2.Size = New System.Drawing.Size(189, 22)
-        Me.LanguageStripMenuItem2.Text = "English"
+        Me.EnglishToolStripMenuItem.MergeAction = System.Windows.Forms.MergeAction.Replace
+        Me.EnglishToolStripMenuItem.Name = "EnglishToolStripMenuItem"
+        Me.EnglishToolStripMenuItem.Size = New System.Drawing.Size(189, 22)
+        Me.EnglishToolStripMenuItem.Text = "English"
         '
-        'LanguageStripMenuItem3
+        'ChineseTraditionalToolStripMenuItem
         '
-        Me.LanguageStripMenuItem3.Name = "LanguageStripMenuItem3"
-        Me.LanguageStripMenuItem3.Size = New System.Drawing.Size(189, 22)
-        Me.LanguageStripMenuItem3.Text = "Chinese(Traditional)"
+        Me.ChineseTraditionalToolStripMenuItem.Name = "ChineseTraditionalToolStripMenuItem"
+        Me.ChineseTraditionalToolStripMenuItem.Size = New System.Drawing.Size(189, 22)
+        Me.ChineseTraditionalToolStripMenuItem.Text = "Chinese(Traditional)"
         '
         'ChineseSimplifiedToolStripMenuItem
         '
@@ -275,9 +275,9 @@ Partial Class ExplorerStyleViewer
     Friend WithEvents 檢查更新ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 圖像摘要資訊匯出ExcelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 圖像摘要資訊匯出至網頁ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents LanguageStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents LanguageStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents LanguageStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LanguageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnglishToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChineseTraditionalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 圖像摘要資訊匯出WordToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ChineseSimplifiedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -108,14 +108,14 @@ Public Class ExplorerStyleViewer
 
         ' All three checks are cleared first so that only the branch matching Lang_code checks
         ' one.
-        LanguageStripMenuItem2.Checked = False
-        LanguageStripMenuItem3.Checked = False
+        EnglishToolStripMenuItem.Checked = False
+        ChineseTraditionalToolStripMenuItem.Checked = False
         ChineseSimplifiedToolStripMenuItem.Checked = False
 
         ' Nothing is applied for "04", because the designer texts are already the Traditional
         ' Chinese strings that ChineseText sets.
         If Lang_code = "04" Then
-            LanguageStripMenuItem3.Checked = True
+            ChineseTraditionalToolStripMenuItem.Checked = True
         End If
 
         If Lang_code = "04s" Then
@@ -127,7 +127,7 @@ Public Class ExplorerStyleViewer
         ' This must stay the same test as the normalisation above, or a code could end up with no
         ' language menu item checked.
         If (Lang_code <> "04") And Not (Lang_code = "04s") Then
-            LanguageStripMenuItem2.Checked = True
+            EnglishToolStripMenuItem.Checked = True
             EnglishText()
         End If
 
@@ -287,7 +287,7 @@ L0:
     Private Sub PropertiesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PropertiesToolStripMenuItem.Click
         Dim FileNames(0) As String
         Dim li As ListViewItem
-        Dim i As Integer, isel As Integer
+        Dim i As Integer
 
         dtvwDirectoryPath = dtvwDirectory.SelectedNode.FullPath
         i = 0
@@ -415,18 +415,18 @@ L0:
     ''' Each language handler sets Lang_code and checks exactly one of the three items before it
     ''' applies the texts.
     ''' </summary>
-    Private Sub LanguageStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LanguageStripMenuItem2.Click
+    Private Sub EnglishToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnglishToolStripMenuItem.Click
         Lang_code = "00"
-        LanguageStripMenuItem2.Checked = True
-        LanguageStripMenuItem3.Checked = False
+        EnglishToolStripMenuItem.Checked = True
+        ChineseTraditionalToolStripMenuItem.Checked = False
         ChineseSimplifiedToolStripMenuItem.Checked = False
         EnglishText()
     End Sub
 
-    Private Sub LanguageStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LanguageStripMenuItem3.Click
+    Private Sub ChineseTraditionalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChineseTraditionalToolStripMenuItem.Click
         Lang_code = "04"
-        LanguageStripMenuItem2.Checked = False
-        LanguageStripMenuItem3.Checked = True
+        EnglishToolStripMenuItem.Checked = False
+        ChineseTraditionalToolStripMenuItem.Checked = True
         ChineseSimplifiedToolStripMenuItem.Checked = False
         ChineseText()
 
@@ -434,8 +434,8 @@ L0:
 
     Private Sub ChineseSimplifiedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChineseSimplifiedToolStripMenuItem.Click
         Lang_code = "04s"
-        LanguageStripMenuItem2.Checked = False
-        LanguageStripMenuItem3.Checked = False
+        EnglishToolStripMenuItem.Checked = False
+        ChineseTraditionalToolStripMenuItem.Checked = False
         ChineseSimplifiedToolStripMenuItem.Checked = True
         SimplifiedText()
 
@@ -463,7 +463,7 @@ L0:
         關於3in1圖像管理系統ToolStripMenuItem.Text = "關於3in1圖像管理系統"
 
         Me.Text = "3in1圖像管理系統"
-        LanguageStripMenuItem1.Text = "語言(&L)"
+        LanguageToolStripMenuItem.Text = "語言(&L)"
     End Sub
 
     Private Sub SimplifiedText()
@@ -481,7 +481,7 @@ L0:
         攝影志工手冊ToolStripMenuItem.Text = "人文真善美志工摄影者手册"
         關於3in1圖像管理系統ToolStripMenuItem.Text = "关于3in1图像管理系统"
         Me.Text = "3in1图像管理系统"
-        LanguageStripMenuItem1.Text = "语言(&L)"
+        LanguageToolStripMenuItem.Text = "语言(&L)"
     End Sub
 
     Private Sub EnglishText()
@@ -500,6 +500,6 @@ L0:
         關於3in1圖像管理系統ToolStripMenuItem.Text = "About"
         ' The window title changes with the language, so every language method must set it.
         Me.Text = "telmevia Image Tools"
-        LanguageStripMenuItem1.Text = "Language(&L)"
+        LanguageToolStripMenuItem.Text = "Language(&L)"
     End Sub
 End Class

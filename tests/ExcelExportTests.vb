@@ -28,11 +28,11 @@ Public Class ExcelExportTests
     Public Sub ForAlbumRenamesChineseHeaders()
         Dim v = Viewer()
         Try
-            v.LanguageStripMenuItem3.PerformClick()
+            v.ChineseTraditionalToolStripMenuItem.PerformClick()
             Dim lines = Export(Function(f) f.RadioButton2)
             Assert.Equal({"Excel A1 = 檔案名稱", "Excel B1 = 描述", "Excel C1 = 日期", "Excel D1 = 地點", "Excel E1 = 攝影者"}, lines.Take(5))
         Finally
-            v.LanguageStripMenuItem2.PerformClick()
+            v.EnglishToolStripMenuItem.PerformClick()
         End Try
     End Sub
 
@@ -45,7 +45,7 @@ Public Class ExcelExportTests
             Assert.Contains("Excel L1 = 快门", lines)
             Assert.Contains(lines, Function(l) l.StartsWith("Excel L") AndAlso l.EndsWith(" = 1/250s"))
         Finally
-            v.LanguageStripMenuItem2.PerformClick()
+            v.EnglishToolStripMenuItem.PerformClick()
         End Try
     End Sub
 

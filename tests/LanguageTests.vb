@@ -19,23 +19,23 @@ Public Class LanguageTests
             For Each kv In saved
                 Environment.SetEnvironmentVariable(kv.Key, kv.Value)
             Next
-            Viewer().LanguageStripMenuItem2.PerformClick()
+            Viewer().EnglishToolStripMenuItem.PerformClick()
         End Try
     End Sub
 
     <Fact>
     Public Sub LanguageMenuRetitlesMenusAndMovesTheCheck()
         Dim v = Viewer()
-        Dim checkedItems = Function() {v.LanguageStripMenuItem2, v.LanguageStripMenuItem3, v.ChineseSimplifiedToolStripMenuItem}.Where(Function(m) m.Checked)
+        Dim checkedItems = Function() {v.EnglishToolStripMenuItem, v.ChineseTraditionalToolStripMenuItem, v.ChineseSimplifiedToolStripMenuItem}.Where(Function(m) m.Checked)
         Try
             v.ChineseSimplifiedToolStripMenuItem.PerformClick()
-            Assert.Equal({"3in1图像管理系统", "帮助(&H)", "语言(&L)"}, {v.Text, v.HelpToolStripMenuItem.Text, v.LanguageStripMenuItem1.Text})
+            Assert.Equal({"3in1图像管理系统", "帮助(&H)", "语言(&L)"}, {v.Text, v.HelpToolStripMenuItem.Text, v.LanguageToolStripMenuItem.Text})
             Assert.Equal({v.ChineseSimplifiedToolStripMenuItem}, checkedItems())
         Finally
-            v.LanguageStripMenuItem2.PerformClick()
+            v.EnglishToolStripMenuItem.PerformClick()
         End Try
-        Assert.Equal({"telmevia Image Tools", "Help(&H)", "Language(&L)"}, {v.Text, v.HelpToolStripMenuItem.Text, v.LanguageStripMenuItem1.Text})
-        Assert.Equal({v.LanguageStripMenuItem2}, checkedItems())
+        Assert.Equal({"telmevia Image Tools", "Help(&H)", "Language(&L)"}, {v.Text, v.HelpToolStripMenuItem.Text, v.LanguageToolStripMenuItem.Text})
+        Assert.Equal({v.EnglishToolStripMenuItem}, checkedItems())
     End Sub
 
     Private Declare Function dup Lib "libc" (ByVal fd As Integer) As Integer

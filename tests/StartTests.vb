@@ -11,7 +11,7 @@ Public Class StartTests
         Assert.Equal(View.Details, list.View)
         Dim viewMenu = v.MenuStrip1.Items.OfType(Of ToolStripMenuItem).Single(Function(m) m.Text = "View(&V)")
         Assert.Equal(4, viewMenu.DropDownItems.Count)
-        Dim checks = {v.LanguageStripMenuItem2, v.LanguageStripMenuItem3, v.ChineseSimplifiedToolStripMenuItem}.Count(Function(m) m.Checked)
+        Dim checks = {v.EnglishToolStripMenuItem, v.ChineseTraditionalToolStripMenuItem, v.ChineseSimplifiedToolStripMenuItem}.Count(Function(m) m.Checked)
         Assert.Equal(1, checks)
     End Sub
 End Class
