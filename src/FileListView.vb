@@ -46,9 +46,7 @@ Partial Class FileListView
 
         ' This is the same ImageList object as the small list, so both views draw the same images
         ' at the same size.
-        Dim ilLarge As ImageList = ilsmall
-
-        LargeImageList = ilLarge
+        LargeImageList = ilsmall
 
         ' Columns in the current language
         If Lang_code = "04" Then
