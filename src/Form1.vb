@@ -70,17 +70,17 @@ Public Class Form1
             .Range("A1").Font.Bold = True
         End With
 
-        ' intRow is an ASCII code used as the column cursor. 66 is "B", because column A holds the
+        ' intCol is an ASCII code used as the column cursor. 66 is "B", because column A holds the
         ' file name. Codes 66-90 give B-Z, 91-116 give AA-AZ (code minus 26), and 117-142 give
         ' BA-BZ (code minus 52). With all 62 items ticked, the last column is code 127, "BK".
-        Dim intRow As Integer = 66, strfield As String = ""
+        Dim intCol As Integer = 66, strfield As String = ""
         For Each item As String In CheckedListBox1.CheckedItems
-            If intRow < 91 Then
-                strfield = Chr(intRow)
-            ElseIf intRow < 117 Then
-                strfield = "A" & Chr(intRow - 26)
-            ElseIf intRow < 143 Then
-                strfield = "B" & Chr(intRow - 52)
+            If intCol < 91 Then
+                strfield = Chr(intCol)
+            ElseIf intCol < 117 Then
+                strfield = "A" & Chr(intCol - 26)
+            ElseIf intCol < 143 Then
+                strfield = "B" & Chr(intCol - 52)
             End If
             Dim stitle As String
             stitle = Trim(item)
@@ -107,16 +107,16 @@ Public Class Form1
             xlsheet.Range(strfield & "1").Value = stitle
             xlsheet.Range(strfield & "1").Font.Bold = True
 
-            intRow += 1
+            intCol += 1
         Next
 
         For Each item As String In CheckedListBox2.CheckedItems
-            If intRow < 91 Then
-                strfield = Chr(intRow)
-            ElseIf intRow < 117 Then
-                strfield = "A" & Chr(intRow - 26)
-            ElseIf intRow < 143 Then
-                strfield = "B" & Chr(intRow - 52)
+            If intCol < 91 Then
+                strfield = Chr(intCol)
+            ElseIf intCol < 117 Then
+                strfield = "A" & Chr(intCol - 26)
+            ElseIf intCol < 143 Then
+                strfield = "B" & Chr(intCol - 52)
             End If
             Dim stitle As String
             stitle = Trim(item)
@@ -132,7 +132,7 @@ Public Class Form1
             xlsheet.Range(strfield & "1").Value = stitle
             xlsheet.Range(strfield & "1").Font.Bold = True
 
-            intRow += 1
+            intCol += 1
         Next
 
         Dim intRowI As Integer = 2
@@ -148,14 +148,14 @@ Public Class Form1
                 ' The data loop must walk the same checked items in the same order as the header
                 ' loops. It starts again at column B for each file; otherwise values land under
                 ' the wrong headers.
-                intRow = 66
+                intCol = 66
                 For Each item As String In CheckedListBox1.CheckedItems
-                    If intRow < 91 Then
-                        strfield = Chr(intRow)
-                    ElseIf intRow < 117 Then
-                        strfield = "A" & Chr(intRow - 26)
-                    ElseIf intRow < 143 Then
-                        strfield = "B" & Chr(intRow - 52)
+                    If intCol < 91 Then
+                        strfield = Chr(intCol)
+                    ElseIf intCol < 117 Then
+                        strfield = "A" & Chr(intCol - 26)
+                    ElseIf intCol < 143 Then
+                        strfield = "B" & Chr(intCol - 52)
                     End If
                     If item = "FileSize(大小)" Then
                         ' This is written as pixel size plus kilobytes of 1000 bytes. For example,
@@ -193,7 +193,7 @@ Public Class Form1
                             xlsheet.Range(strfield & intRowI.ToString()).Value = exif(Mid(item, 1, InStr(item, "(") - 1)).value
                         End If
                     End If
-                    intRow += 1
+                    intCol += 1
                 Next
                 Dim xml As Object
                 xml = CreateObject("MSXML2.DOMDocument")
@@ -294,16 +294,16 @@ Public Class Form1
                             Next
                         End If
 
-                        If intRow < 91 Then
-                            strfield = Chr(intRow)
-                        ElseIf intRow < 117 Then
-                            strfield = "A" & Chr(intRow - 26)
-                        ElseIf intRow < 143 Then
-                            strfield = "B" & Chr(intRow - 52)
+                        If intCol < 91 Then
+                            strfield = Chr(intCol)
+                        ElseIf intCol < 117 Then
+                            strfield = "A" & Chr(intCol - 26)
+                        ElseIf intCol < 143 Then
+                            strfield = "B" & Chr(intCol - 52)
                         End If
                         xlsheet.Range(strfield & intRowI.ToString()).Value = ret
 
-                        intRow += 1
+                        intCol += 1
                     Next
                 End If
 
@@ -319,15 +319,15 @@ Public Class Form1
                             If Trim(node.Text) <> "" Then metaxml = metaxml & Trim(node.Text)
                         Next
 
-                        If intRow < 91 Then
-                            strfield = Chr(intRow)
-                        ElseIf intRow < 117 Then
-                            strfield = "A" & Chr(intRow - 26)
-                        ElseIf intRow < 143 Then
-                            strfield = "B" & Chr(intRow - 52)
+                        If intCol < 91 Then
+                            strfield = Chr(intCol)
+                        ElseIf intCol < 117 Then
+                            strfield = "A" & Chr(intCol - 26)
+                        ElseIf intCol < 143 Then
+                            strfield = "B" & Chr(intCol - 52)
                         End If
                         xlsheet.Range(strfield & intRowI.ToString()).Value = metaxml
-                        intRow += 1
+                        intCol += 1
                     Next
                 End If
 
