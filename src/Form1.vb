@@ -137,13 +137,13 @@ Public Class Form1
 
         Dim intRowI As Integer = 2
         For Each selectedPath In strFilePath
-            Dim files = fs.Getfileinfo(selectedPath)
+            Dim file = fs.Getfileinfo(selectedPath)
 
             ' Only these four extensions produce a row. Other files are passed over without
             ' advancing intRowI, so no blank rows appear.
-            If LCase(files.extension) = ".jpg" Or LCase(files.extension) = ".gif" Or LCase(files.extension) = ".tif" Or LCase(files.extension) = ".png" Then
+            If LCase(file.extension) = ".jpg" Or LCase(file.extension) = ".gif" Or LCase(file.extension) = ".tif" Or LCase(file.extension) = ".png" Then
                 Dim exif = jp.OpenInfo(selectedPath)
-                xlsheet.Range("A" & intRowI.ToString()).Value = files.fullname
+                xlsheet.Range("A" & intRowI.ToString()).Value = file.fullname
 
                 ' The data loop must walk the same checked items in the same order as the header
                 ' loops. It starts again at column B for each file; otherwise values land under
@@ -160,7 +160,7 @@ Public Class Form1
                     If item = "FileSize(大小)" Then
                         ' This is written as pixel size plus kilobytes of 1000 bytes. For example,
                         ' 4000x3000 pixels and 2,456,789 bytes give "4000x3000 2457K".
-                        xlsheet.Range(strfield & intRowI.ToString()).Value = exif("PixelXDimension").value & "x" & exif("PixelYDimension").value & " " & System.Math.Round(files.length / 1000, 0) & "K"
+                        xlsheet.Range(strfield & intRowI.ToString()).Value = exif("PixelXDimension").value & "x" & exif("PixelYDimension").value & " " & System.Math.Round(file.length / 1000, 0) & "K"
                     ElseIf item = "FNumber(光圈)" Then
                         ' The value is rounded to one decimal, e.g. 2.8; an empty tag writes 0.
                         Dim var As Double = 0
@@ -209,8 +209,8 @@ Public Class Form1
 
                 ' For "C:\pics\a.jpg" this gives "C:\pics\a.xml". The .meta name keeps the
                 ' extension, giving "C:\pics\a.jpg.meta".
-                xmlfile = Trim((Mid(files.fullname, 1, InStrRev(files.fullname, ".") - 1))) & ".xml"
-                xmlfilemeta = (files.fullname + ".meta")
+                xmlfile = Trim((Mid(file.fullname, 1, InStrRev(file.fullname, ".") - 1))) & ".xml"
+                xmlfilemeta = (file.fullname + ".meta")
 
                 Dim ret
                 ret = ""
