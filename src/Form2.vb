@@ -101,7 +101,7 @@ Public Class Form2
             Dim file As New IO.FileInfo(str)
             ' Files of other types get no slide.
             If LCase(file.Extension) = ".jpeg" Or LCase(file.Extension) = ".jpg" Or LCase(file.Extension) = ".gif" Or LCase(file.Extension) = ".tif" Or LCase(file.Extension) = ".png" Then
-                Dim xmlJPEG As Object = myASPJPEG.OpenInfo(str)
+                Dim exif As Object = myASPJPEG.OpenInfo(str)
                 myASPJPEG.Open(str)
                 Dim W As Object = myASPJPEG.OriginalWidth
                 Dim H As Object = myASPJPEG.OriginalHeight
@@ -123,8 +123,8 @@ Public Class Form2
 
                 ' Per EXIF, orientation 6 needs a quarter turn clockwise and 8 a quarter turn
                 ' counterclockwise.
-                If Trim(xmlJPEG("Orientation").value) = "8" Then myASPJPEG.RotateL()
-                If Trim(xmlJPEG("Orientation").value) = "6" Then myASPJPEG.RotateR()
+                If Trim(exif("Orientation").value) = "8" Then myASPJPEG.RotateL()
+                If Trim(exif("Orientation").value) = "6" Then myASPJPEG.RotateR()
 
                 Dim tmp_imgname As String = System.IO.Path.GetTempPath + Guid.NewGuid().ToString + ".jpg"
                 myASPJPEG.Save(tmp_imgname)
@@ -132,7 +132,7 @@ Public Class Form2
                 ' Paragraphs in PowerPoint text end with vbCr.
                 Dim slide_text As String = file.Name
                 For Each str1 As String In Me.CheckedListBox1.CheckedItems
-                    slide_text = slide_text & vbCr & FieldName(str1) & ": " & Trim(xmlJPEG(Mid(str1, 1, InStr(str1, "(") - 1)).value)
+                    slide_text = slide_text & vbCr & FieldName(str1) & ": " & Trim(exif(Mid(str1, 1, InStr(str1, "(") - 1)).value)
                 Next
 
                 ' The captions come from "a.jpg.meta" (PhotographData fields) or, when that does not

@@ -323,7 +323,7 @@ Public Class Form3
             ' Files of other types get no row at all. This matters for selections taken from the
             ' explorer view, which are not filtered like the dialog.
             If LCase(file.extension) = ".jpeg" Or LCase(file.extension) = ".jpg" Or LCase(file.extension) = ".gif" Or LCase(file.extension) = ".tif" Or LCase(file.extension) = ".png" Then
-                Dim xmlJPEG As Object = myASPJPEG.OpenInfo(str)
+                Dim exif As Object = myASPJPEG.OpenInfo(str)
                 myASPJPEG.Open(str)
                 Dim w As Object
                 Dim H As Object
@@ -352,10 +352,10 @@ Public Class Form3
 
                 ' Per EXIF, orientation 6 needs a quarter turn clockwise and 8 a quarter turn
                 ' counterclockwise. Other values are left as stored.
-                If Trim(xmlJPEG("Orientation").value) = "8" Then
+                If Trim(exif("Orientation").value) = "8" Then
                     myASPJPEG.RotateL()
                 End If
-                If Trim(xmlJPEG("Orientation").value) = "6" Then
+                If Trim(exif("Orientation").value) = "6" Then
                     myASPJPEG.RotateR()
                 End If
 
@@ -382,7 +382,7 @@ Public Class Form3
                     tmp_num = tmp_num + 1
                     ' The key before "(" is also the property name looked up in the image info.
                     ' Relabeling the items in Form3_Load must leave that part unchanged.
-                    strContent = Trim(xmlJPEG(Mid(str1, 1, InStr(str1, "(") - 1)).value)
+                    strContent = Trim(exif(Mid(str1, 1, InStr(str1, "(") - 1)).value)
                     WordApp.Selection.MoveRight(Unit:=Microsoft.Office.Interop.Word.WdUnits.wdCell, Count:=1)
                     WordApp.Selection.Tables(1).Columns(tmp_num).AutoFit()
                     WordApp.Selection.TypeText(strContent)
