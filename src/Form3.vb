@@ -176,8 +176,8 @@ Public Class Form3
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim myASPJPEG As Object = New ASPJPEGLib.ASPJpeg
-        Dim fddoc As Object
-        fddoc = New Microsoft.VisualBasic.FileIO.FileSystem
+        Dim fso As Object
+        fso = New Microsoft.VisualBasic.FileIO.FileSystem
 
         'Word
         Dim WordApp As Microsoft.Office.Interop.Word.Application
@@ -212,7 +212,7 @@ Public Class Form3
                 Next
 
                 ' The heading uses the folder of the first chosen file only.
-                Dim fddoc_x As Object = fddoc.Getfileinfo(OpenFileDialog1.FileNames(0))
+                Dim fddoc_x As Object = fso.Getfileinfo(OpenFileDialog1.FileNames(0))
                 Foldername = fddoc_x.fullname
                 ' This reminder is shown before the export starts, not after it.
                 If Lang_code = "04" Then MsgBox("匯出完成後Word需另存新檔，請務必點選 [工具] [壓縮圖片] ," & vbCrLf & "並設定壓縮選項後，再行儲存。", MsgBoxStyle.Information, "特別叮嚀事項")
@@ -318,7 +318,7 @@ Public Class Form3
         Table.cell(1, 1).range.select()
         For Each str In strs
             '先轉檔存放到暫存檔
-            Dim file As Object = fddoc.Getfileinfo(str)
+            Dim file As Object = fso.Getfileinfo(str)
 
             ' Files of other types get no row at all. This matters for selections taken from the
             ' explorer view, which are not filtered like the dialog.
