@@ -212,8 +212,7 @@ Public Class Form3
                 Next
 
                 ' The heading uses the folder of the first chosen file only.
-                Dim fddoc_x As Object = fso.Getfileinfo(OpenFileDialog1.FileNames(0))
-                Foldername = fddoc_x.fullname
+                Foldername = fso.Getfileinfo(OpenFileDialog1.FileNames(0)).fullname
                 ' This reminder is shown before the export starts, not after it.
                 If Lang_code = "04" Then MsgBox("匯出完成後Word需另存新檔，請務必點選 [工具] [壓縮圖片] ," & vbCrLf & "並設定壓縮選項後，再行儲存。", MsgBoxStyle.Information, "特別叮嚀事項")
                 If Lang_code = "04s" Then MsgBox("汇出完成后Word需另存新档，请务必点选[工具] [压缩图片] ," & vbCrLf & "并设定压缩选项后，再行储存。", MsgBoxStyle.Information, "特别叮咛事项")
