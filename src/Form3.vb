@@ -199,11 +199,8 @@ Public Class Form3
         ' explorer view.
         If Me.Tag = 1 Then  '由檔案開啟
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim aryFileNames() As String
-                aryFileNames = OpenFileDialog1.FileNames
-
                 '將所有選取的檔名存放在strs陣列
-                For Each tmp_filepath As String In aryFileNames
+                For Each tmp_filepath As String In OpenFileDialog1.FileNames
                     ' The array grows by one slot per file, so strs ends with exactly the chosen
                     ' files.
                     ReDim Preserve strs(j)
