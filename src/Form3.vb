@@ -355,11 +355,9 @@ Public Class Form3
                     myASPJPEG.RotateR()
                 End If
 
-                Dim tempDir As String = System.IO.Path.GetTempPath
-                Dim myGuid As Guid = Guid.NewGuid()
                 ' A new GUID per image keeps temporary names from clashing within this loop or
                 ' with other runs.
-                tmp_imgname = tempDir + myGuid.ToString + ".jpg"
+                tmp_imgname = System.IO.Path.GetTempPath + Guid.NewGuid().ToString + ".jpg"
                 myASPJPEG.Save(tmp_imgname)
                 WordApp.Selection.InsertRowsBelow()
                 WordApp.Selection.TypeText(Mid(str, (InStrRev(str, IO.Path.DirectorySeparatorChar) + 1)))
