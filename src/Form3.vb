@@ -392,9 +392,9 @@ Public Class Form3
                 ' Set the ServerHTTPRequest property to True. 
                 XmlDoc.setProperty("ServerHTTPRequest", True)
                 ' The sidecar is looked up under two names. For "C:\P\a.jpg", Meta_file is
-                ' "C:\P\a.jpg.meta" (PhotographData fields) and Meta_file_tmp is "C:\P\a.xml" (axm
+                ' "C:\P\a.jpg.meta" (PhotographData fields) and Xml_file is "C:\P\a.xml" (axm
                 ' columns). The .xml file is read only when the .meta file does not load.
-                Dim Meta_file_tmp As Object = Trim(Mid(file.fullname, 1, InStrRev(file.fullname, ".") - 1)) & ".xml"
+                Dim Xml_file As Object = Trim(Mid(file.fullname, 1, InStrRev(file.fullname, ".") - 1)) & ".xml"
                 Dim Meta_file As Object = file.fullname & ".meta"
                 Dim Meta_check As Object = ""
                 Dim tmp_col As Integer = 1
@@ -511,7 +511,7 @@ Public Class Form3
 
                 ' The .xml fallback fills the same columns from 2 onward, so the counter restarts.
                 tmp_col = 1
-                If Meta_check <> "Y" And XmlDoc.Load(Meta_file_tmp) Then
+                If Meta_check <> "Y" And XmlDoc.Load(Xml_file) Then
 
                     For Each str1 In Me.CheckedListBox2.CheckedItems
                         tmp_col = tmp_col + 1
