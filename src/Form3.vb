@@ -321,7 +321,7 @@ Public Class Form3
             If LCase(file.extension) = ".jpeg" Or LCase(file.extension) = ".jpg" Or LCase(file.extension) = ".gif" Or LCase(file.extension) = ".tif" Or LCase(file.extension) = ".png" Then
                 Dim exif As Object = myASPJPEG.OpenInfo(str)
                 myASPJPEG.Open(str)
-                Dim w As Object
+                Dim W As Object
                 Dim H As Object
                 W = myASPJPEG.OriginalWidth
                 H = myASPJPEG.OriginalHeight
