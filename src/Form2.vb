@@ -156,11 +156,11 @@ Public Class Form2
                 Next
 
                 slide_num = slide_num + 1
-                ' 12 is PowerPoint's blank slide layout, 1 horizontal text. The picture is embedded, so
+                ' 12 is PowerPoint's blank slide layout. The picture is embedded, so
                 ' the temporary file can be deleted right after.
                 Dim slide As Microsoft.Office.Interop.PowerPoint.Slide = pres.Slides.Add(slide_num, 12)
                 slide.Shapes.AddPicture(tmp_imgname, False, True, 20, 20)
-                slide.Shapes.AddTextbox(1, 380, 20, 320, 500).TextFrame.TextRange.Text = slide_text
+                slide.Shapes.AddTextbox(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, 380, 20, 320, 500).TextFrame.TextRange.Text = slide_text
                 System.IO.File.Delete(tmp_imgname)
             End If
         Next
