@@ -4,7 +4,7 @@ Public Class Form5
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim oASPJPEG As Object = New ASPJPEGLib.ASPJpegClass
-        Dim winFILE As Object = New Microsoft.VisualBasic.FileIO.FileSystem
+        Dim fso As Object = New Microsoft.VisualBasic.FileIO.FileSystem
         Dim winfold As String = ""
         Dim winfold2 As String = ""
         Dim winfold3 As String = ""
@@ -25,7 +25,7 @@ Public Class Form5
                 ' The output is named after the folder of the first file and written into it:
                 ' C:\Photos\Trip\a.jpg gives C:\Photos\Trip\Trip.txt. A file at a drive root,
                 ' C:\a.jpg, leaves "C:" with no backslash and gives C:\3in1Image.txt.
-                winfold = winFILE.Getfileinfo(OpenFileDialog1.FileNames(0)).fullname
+                winfold = fso.Getfileinfo(OpenFileDialog1.FileNames(0)).fullname
                 winfold2 = Mid(winfold, 1, InStrRev(winfold, IO.Path.DirectorySeparatorChar) - 1)
                 If InStrRev(winfold2, IO.Path.DirectorySeparatorChar) = 0 Then
                     winfold3 = "3in1Image"
@@ -123,7 +123,7 @@ Public Class Form5
                 Dim metaFilename1 As Object
                 Dim nodeItem As Object
 
-                File = winFILE.Getfileinfo(current_selection)
+                File = fso.Getfileinfo(current_selection)
 
                 ' Other extensions write nothing here, leaving only the empty row from PrintLine
                 ' below.
