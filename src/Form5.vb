@@ -5,9 +5,9 @@ Public Class Form5
 
         Dim oASPJPEG As Object = New ASPJPEGLib.ASPJpegClass
         Dim fso As Object = New Microsoft.VisualBasic.FileIO.FileSystem
-        Dim winfold As String = ""
-        Dim winfold2 As String = ""
-        Dim winfold3 As String = ""
+        Dim sFullPath As String = ""
+        Dim sFolder As String = ""
+        Dim sOutputName As String = ""
         ' Starts with one empty element, and ReDim Preserve grows it one slot per file.
         Dim sPath_Filename(0) As String
         Dim i_item As Integer = 0
@@ -25,12 +25,12 @@ Public Class Form5
                 ' The output is named after the folder of the first file and written into it:
                 ' C:\Photos\Trip\a.jpg gives C:\Photos\Trip\Trip.txt. A file at a drive root,
                 ' C:\a.jpg, leaves "C:" with no backslash and gives C:\3in1Image.txt.
-                winfold = fso.Getfileinfo(OpenFileDialog1.FileNames(0)).fullname
-                winfold2 = Mid(winfold, 1, InStrRev(winfold, IO.Path.DirectorySeparatorChar) - 1)
-                If InStrRev(winfold2, IO.Path.DirectorySeparatorChar) = 0 Then
-                    winfold3 = "3in1Image"
+                sFullPath = fso.Getfileinfo(OpenFileDialog1.FileNames(0)).fullname
+                sFolder = Mid(sFullPath, 1, InStrRev(sFullPath, IO.Path.DirectorySeparatorChar) - 1)
+                If InStrRev(sFolder, IO.Path.DirectorySeparatorChar) = 0 Then
+                    sOutputName = "3in1Image"
                 Else
-                    winfold3 = Trim(Mid(winfold2, InStrRev(winfold2, IO.Path.DirectorySeparatorChar) + 1))
+                    sOutputName = Trim(Mid(sFolder, InStrRev(sFolder, IO.Path.DirectorySeparatorChar) + 1))
                 End If
             Else
                 If Lang_code = "04" Then MsgBox("未選取圖像資料", MsgBoxStyle.Information, "訊息")
@@ -53,19 +53,19 @@ Public Class Form5
             End If
             ' The trailing backslash lets the same trimming yield the directory itself:
             ' D:\Archive\Event gives D:\Archive\Event\Event.txt.
-            winfold = ExplorerStyleViewer.dtvwDirectoryPath + IO.Path.DirectorySeparatorChar
-            winfold2 = Mid(winfold, 1, InStrRev(winfold, IO.Path.DirectorySeparatorChar) - 1)
-            If InStrRev(winfold2, IO.Path.DirectorySeparatorChar) = 0 Then
-                winfold3 = "3in1Image"
+            sFullPath = ExplorerStyleViewer.dtvwDirectoryPath + IO.Path.DirectorySeparatorChar
+            sFolder = Mid(sFullPath, 1, InStrRev(sFullPath, IO.Path.DirectorySeparatorChar) - 1)
+            If InStrRev(sFolder, IO.Path.DirectorySeparatorChar) = 0 Then
+                sOutputName = "3in1Image"
             Else
-                winfold3 = Trim(Mid(winfold2, InStrRev(winfold2, IO.Path.DirectorySeparatorChar) + 1))
+                sOutputName = Trim(Mid(sFolder, InStrRev(sFolder, IO.Path.DirectorySeparatorChar) + 1))
             End If
         End If
         Me.Tag = 1
 
         ' Output mode replaces any existing file of that name. Print writes without ending the
         ' line, and PrintLine ends each row.
-        FileOpen(1, winfold2 + IO.Path.DirectorySeparatorChar + winfold3 + ".txt", OpenMode.Output)
+        FileOpen(1, sFolder + IO.Path.DirectorySeparatorChar + sOutputName + ".txt", OpenMode.Output)
         Try
 
             If Lang_code = "04" Then Print(1, "檔案名稱")
@@ -349,7 +349,7 @@ Public Class Form5
             ' does not wait for Notepad.
             FileClose(1)
         End Try
-        Shell("notepad.exe """ + winfold2 + IO.Path.DirectorySeparatorChar + winfold3 + ".txt""", AppWinStyle.NormalFocus, False)
+        Shell("notepad.exe """ + sFolder + IO.Path.DirectorySeparatorChar + sOutputName + ".txt""", AppWinStyle.NormalFocus, False)
         Close()
 
     End Sub
