@@ -118,8 +118,8 @@ Public Class Form5
                 Dim meta1 As String
                 Dim xmlJPEG As Object
                 Dim metaFilename As Object
-                Dim meta3 As Object
-                Dim meta3s As Object
+                Dim XmlDoc As Object
+                Dim nodes As Object
                 Dim metaFilename1 As Object
                 Dim nodeItem As Object
 
@@ -185,10 +185,10 @@ Public Class Form5
 
                     ' async False makes Load block and return whether the file parsed, which the If
                     ' tests below rely on.
-                    meta3 = CreateObject("MSXML2.DOMDocument")
-                    meta3.async = False
-                    meta3.resolveExternals = False
-                    meta3.setProperty("ServerHTTPRequest", True)
+                    XmlDoc = CreateObject("MSXML2.DOMDocument")
+                    XmlDoc.async = False
+                    XmlDoc.resolveExternals = False
+                    XmlDoc.setProperty("ServerHTTPRequest", True)
                     ' Each image has two possible caption sidecars. For D:\x\a.jpg the .meta file is
                     ' D:\x\a.jpg.meta, which is read first, and the .xml file is D:\x\a.xml, which is
                     ' the fallback.
@@ -196,7 +196,7 @@ Public Class Form5
                     metaFilename1 = File.fullname + ".meta"
                     linespace = ""
                     meta = ""
-                    If meta3.Load(metaFilename1) Then
+                    If XmlDoc.Load(metaFilename1) Then
 
                         ' Marks that the .meta sidecar loaded, so the .xml block below is skipped. It
                         ' is reset to "" for every image above.
@@ -206,107 +206,107 @@ Public Class Form5
                             ' Every CheckedListBox2 item must contain "(". With none, InStr returns 0,
                             ' the length passed to Mid becomes -1 and Mid throws.
                             If Mid(value, 1, InStr(value, "(") - 1) = "event" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Event']")
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Event']")
                                 ' All matching nodes are joined with no separator and blank ones are
                                 ' dropped, e.g. "A" and "B" give "AB". Field ids are matched exactly
                                 ' as written.
-                                For Each nodeItem In meta3s
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "description" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Description']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Description']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "people" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='PersonName']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='PersonName']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "start_date" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "end_date" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Even End Date']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Even End Date']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "location_solvolia" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='SolvoLia Offices']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='SolvoLia Offices']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "location" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "location_other" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "keyword" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Keywords']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Keywords']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "image_subject" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='By Region']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='By Region']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "photographer" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "provider" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
                                 Next
                             End If
                             If Mid(value, 1, InStr(value, "(") - 1) = "remark" Then
-                                meta3s = meta3.selectNodes("/PhotographData/Field[@id='Notes']")
-                                For Each nodeItem In meta3s
+                                nodes = XmlDoc.selectNodes("/PhotographData/Field[@id='Notes']")
+                                For Each nodeItem In nodes
                                     If Trim(nodeItem.Text) <> "" Then
                                         meta = meta & Trim(nodeItem.Text)
                                     End If
@@ -324,13 +324,13 @@ Public Class Form5
                     meta = ""
                     ' VB And evaluates both sides, so the .xml load is attempted even when the .meta
                     ' load succeeded. Its fields are written only when the .meta file did not load.
-                    If linespace <> "Y" And meta3.Load(metaFilename) Then
+                    If linespace <> "Y" And XmlDoc.Load(metaFilename) Then
                         For Each value As String In CheckedListBox2.CheckedItems
                             meta = ""
                             ' The column name is the item text before "(", so CheckedListBox2 keys
                             ' must equal the column names in the .xml sidecar.
-                            meta3s = meta3.selectNodes("/axm/table/column[@name='" + Mid(value, 1, InStr(value, "(") - 1) + "']")
-                            For Each nodeItem In meta3s
+                            nodes = XmlDoc.selectNodes("/axm/table/column[@name='" + Mid(value, 1, InStr(value, "(") - 1) + "']")
+                            For Each nodeItem In nodes
                                 If Trim(nodeItem.Text) <> "" Then
                                     meta = meta & Trim(nodeItem.Text)
                                 End If
