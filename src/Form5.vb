@@ -141,30 +141,30 @@ Public Class Form5
                             ' give "4000x3000 2457K". The divisor is 1000, not 1024.
                             meta1 = xmlJPEG("PixelXDimension").value & "x" & xmlJPEG("PixelYDimension").value & " " & Math.Round(File.length / 1000, 0) & "K"
                         ElseIf value = "FNumber(光圈)" Then
-                            Dim meta3Fnum As Double = 0
+                            Dim Fnum As Double = 0
                             If Trim(xmlJPEG("FNumber").value) <> "" Then
                                 ' Rounded to one decimal, e.g. 2.8000 gives 2.8. An empty tag gives 0.
-                                meta3Fnum = Math.Round(CDbl(xmlJPEG("FNumber").value), 1)
+                                Fnum = Math.Round(CDbl(xmlJPEG("FNumber").value), 1)
                             End If
-                            meta1 = meta3Fnum
+                            meta1 = Fnum
                         ElseIf value = "ExposureTime(快門)" Or value = "ExposureTime(快门)" Then
-                            Dim meta3exptime As String
-                            Dim meta3exptime_value As Double = 0
-                            meta3exptime = Trim(xmlJPEG("ExposureTime").value)
-                            If meta3exptime <> "" Then
-                                meta3exptime_value = xmlJPEG("ExposureTime").value
+                            Dim exptime As String
+                            Dim exptime_value As Double = 0
+                            exptime = Trim(xmlJPEG("ExposureTime").value)
+                            If exptime <> "" Then
+                                exptime_value = xmlJPEG("ExposureTime").value
                                 ' Times under one second become a reciprocal, e.g. 0.008 gives 1/125s.
                                 ' Zero is kept out of the division and, like values of 1 or more,
                                 ' keeps its raw text plus "s", e.g. "2" gives "2s".
-                                If meta3exptime_value < 1 And meta3exptime_value <> 0 Then
-                                    meta3exptime_value = Math.Round(1 / meta3exptime_value, 0)
-                                    meta3exptime = "1/" & CStr(meta3exptime_value) & "s"
+                                If exptime_value < 1 And exptime_value <> 0 Then
+                                    exptime_value = Math.Round(1 / exptime_value, 0)
+                                    exptime = "1/" & CStr(exptime_value) & "s"
                                 Else
-                                    meta3exptime = meta3exptime & "s"
+                                    exptime = exptime & "s"
                                 End If
 
                             End If
-                            meta1 = meta3exptime
+                            meta1 = exptime
 
                         ElseIf InStr(value, "(") = 0 Then
                             ' The tag name is the item text before "(" or the trimmed item, so list
