@@ -117,10 +117,10 @@ Public Class Form5
                 Dim meta As Object
                 Dim meta1 As String
                 Dim xmlJPEG As Object
-                Dim metaFilename As Object
+                Dim xmlFilename As Object
                 Dim XmlDoc As Object
                 Dim nodes As Object
-                Dim metaFilename1 As Object
+                Dim metaFilename As Object
                 Dim nodeItem As Object
 
                 File = fso.Getfileinfo(current_selection)
@@ -192,11 +192,11 @@ Public Class Form5
                     ' Each image has two possible caption sidecars. For D:\x\a.jpg the .meta file is
                     ' D:\x\a.jpg.meta, which is read first, and the .xml file is D:\x\a.xml, which is
                     ' the fallback.
-                    metaFilename = Trim(Mid(File.fullname, 1, InStrRev(File.fullname, ".") - 1)) + ".xml"
-                    metaFilename1 = File.fullname + ".meta"
+                    xmlFilename = Trim(Mid(File.fullname, 1, InStrRev(File.fullname, ".") - 1)) + ".xml"
+                    metaFilename = File.fullname + ".meta"
                     linespace = ""
                     meta = ""
-                    If XmlDoc.Load(metaFilename1) Then
+                    If XmlDoc.Load(metaFilename) Then
 
                         ' Marks that the .meta sidecar loaded, so the .xml block below is skipped. It
                         ' is reset to "" for every image above.
@@ -324,7 +324,7 @@ Public Class Form5
                     meta = ""
                     ' VB And evaluates both sides, so the .xml load is attempted even when the .meta
                     ' load succeeded. Its fields are written only when the .meta file did not load.
-                    If linespace <> "Y" And XmlDoc.Load(metaFilename) Then
+                    If linespace <> "Y" And XmlDoc.Load(xmlFilename) Then
                         For Each value As String In CheckedListBox2.CheckedItems
                             meta = ""
                             ' The column name is the item text before "(", so CheckedListBox2 keys
