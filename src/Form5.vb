@@ -109,7 +109,7 @@ Public Class Form5
             Next
 
             PrintLine(1)
-            Dim linespace As Object
+            Dim Meta_check As Object
 
             For Each current_selection As String In sPath_Filename
 
@@ -194,13 +194,13 @@ Public Class Form5
                     ' the fallback.
                     xmlFilename = Trim(Mid(File.fullname, 1, InStrRev(File.fullname, ".") - 1)) + ".xml"
                     metaFilename = File.fullname + ".meta"
-                    linespace = ""
+                    Meta_check = ""
                     meta = ""
                     If XmlDoc.Load(metaFilename) Then
 
                         ' Marks that the .meta sidecar loaded, so the .xml block below is skipped. It
                         ' is reset to "" for every image above.
-                        linespace = "Y"
+                        Meta_check = "Y"
                         For Each value As String In CheckedListBox2.CheckedItems
                             meta = ""
                             ' Every CheckedListBox2 item must contain "(". With none, InStr returns 0,
@@ -324,7 +324,7 @@ Public Class Form5
                     meta = ""
                     ' VB And evaluates both sides, so the .xml load is attempted even when the .meta
                     ' load succeeded. Its fields are written only when the .meta file did not load.
-                    If linespace <> "Y" And XmlDoc.Load(xmlFilename) Then
+                    If Meta_check <> "Y" And XmlDoc.Load(xmlFilename) Then
                         For Each value As String In CheckedListBox2.CheckedItems
                             meta = ""
                             ' The column name is the item text before "(", so CheckedListBox2 keys
