@@ -115,7 +115,7 @@ Public Class Form5
 
                 Dim File As Object
                 Dim meta As Object
-                Dim meta1 As String
+                Dim sField As String
                 Dim xmlJPEG As Object
                 Dim xmlFilename As Object
                 Dim XmlDoc As Object
@@ -139,14 +139,14 @@ Public Class Form5
                         If value = "FileSize(大小)" Then
                             ' Builds the size column, e.g. 4000 by 3000 pixels and 2,457,300 bytes
                             ' give "4000x3000 2457K". The divisor is 1000, not 1024.
-                            meta1 = xmlJPEG("PixelXDimension").value & "x" & xmlJPEG("PixelYDimension").value & " " & Math.Round(File.length / 1000, 0) & "K"
+                            sField = xmlJPEG("PixelXDimension").value & "x" & xmlJPEG("PixelYDimension").value & " " & Math.Round(File.length / 1000, 0) & "K"
                         ElseIf value = "FNumber(光圈)" Then
                             Dim Fnum As Double = 0
                             If Trim(xmlJPEG("FNumber").value) <> "" Then
                                 ' Rounded to one decimal, e.g. 2.8000 gives 2.8. An empty tag gives 0.
                                 Fnum = Math.Round(CDbl(xmlJPEG("FNumber").value), 1)
                             End If
-                            meta1 = Fnum
+                            sField = Fnum
                         ElseIf value = "ExposureTime(快門)" Or value = "ExposureTime(快门)" Then
                             Dim exptime As String
                             Dim exptime_value As Double = 0
@@ -164,23 +164,23 @@ Public Class Form5
                                 End If
 
                             End If
-                            meta1 = exptime
+                            sField = exptime
 
                         ElseIf InStr(value, "(") = 0 Then
                             ' The tag name is the item text before "(" or the trimmed item, so list
                             ' items must be spelled as AspJpeg tag names.
-                            meta1 = xmlJPEG(Trim(value)).value
+                            sField = xmlJPEG(Trim(value)).value
                         Else
-                            meta1 = xmlJPEG(Mid(value, 1, InStr(value, "(") - 1)).value
+                            sField = xmlJPEG(Mid(value, 1, InStr(value, "(") - 1)).value
                         End If
 
                         ' Quotes are doubled before the wrap test, so a value with a quote is both
                         ' escaped and wrapped. Reversing the two steps would double the wrapping
                         ' quotes. Example: 5" print, a becomes "5"" print, a".
-                        If InStr(meta1, """") <> 0 Then meta1 = Replace(meta1, """", """""")
-                        If InStr(meta1, """") <> 0 Or InStr(meta1, ",") <> 0 Then meta1 = """" & meta1 & """"
+                        If InStr(sField, """") <> 0 Then sField = Replace(sField, """", """""")
+                        If InStr(sField, """") <> 0 Or InStr(sField, ",") <> 0 Then sField = """" & sField & """"
 
-                        Print(1, "," + meta1)
+                        Print(1, "," + sField)
                     Next
 
                     ' async False makes Load block and return whether the file parsed, which the If
@@ -312,10 +312,10 @@ Public Class Form5
                                     End If
                                 Next
                             End If
-                            meta1 = meta
-                            If InStr(meta1, """") <> 0 Then meta1 = Replace(meta1, """", """""")
-                            If InStr(meta1, """") <> 0 Or InStr(meta1, ",") <> 0 Then meta1 = """" & meta1 & """"
-                            Print(1, "," + meta1)
+                            sField = meta
+                            If InStr(sField, """") <> 0 Then sField = Replace(sField, """", """""")
+                            If InStr(sField, """") <> 0 Or InStr(sField, ",") <> 0 Then sField = """" & sField & """"
+                            Print(1, "," + sField)
                         Next
                     End If
 
@@ -335,10 +335,10 @@ Public Class Form5
                                     meta = meta & Trim(nodeItem.Text)
                                 End If
                             Next
-                            meta1 = meta
-                            If InStr(meta1, """") <> 0 Then meta1 = Replace(meta1, """", """""")
-                            If InStr(meta1, """") <> 0 Or InStr(meta1, ",") <> 0 Then meta1 = """" & meta1 & """"
-                            Print(1, "," + meta1)
+                            sField = meta
+                            If InStr(sField, """") <> 0 Then sField = Replace(sField, """", """""")
+                            If InStr(sField, """") <> 0 Or InStr(sField, ",") <> 0 Then sField = """" & sField & """"
+                            Print(1, "," + sField)
                         Next
                     End If
                 End If
