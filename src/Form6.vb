@@ -153,8 +153,8 @@ Public Class Form6
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim Jpeg As Object = New ASPJPEGLib.ASPJpegClass
         Dim fso As Object = New Microsoft.VisualBasic.FileIO.FileSystem
-        Dim xstr As String = ""
-        Dim xPath As String = ""
+        Dim filePath As String = ""
+        Dim folderPath As String = ""
         Dim fname As String = ""
         Dim fnames(0) As String
         Dim xcount As Integer = 0
@@ -167,12 +167,12 @@ Public Class Form6
                     fnames(xcount) = ffname
                     xcount = xcount + 1
                 Next
-                xstr = fso.Getfileinfo(OpenFileDialog1.FileNames(0)).fullname
+                filePath = fso.Getfileinfo(OpenFileDialog1.FileNames(0)).fullname
                 ' The page is written to the first file's folder and named after that folder. For
                 ' example, C:\Photos\Trip\a.jpg gives C:\Photos\Trip\Trip.htm. If the folder is a
                 ' drive root, the name is "3in1Image".
-                xPath = Mid(xstr, 1, InStrRev(xstr, IO.Path.DirectorySeparatorChar) - 1)
-                If InStrRev(xPath, IO.Path.DirectorySeparatorChar) = 0 Then fname = "3in1Image" Else fname = Trim(Mid(xPath, InStrRev(xPath, IO.Path.DirectorySeparatorChar) + 1))
+                folderPath = Mid(filePath, 1, InStrRev(filePath, IO.Path.DirectorySeparatorChar) - 1)
+                If InStrRev(folderPath, IO.Path.DirectorySeparatorChar) = 0 Then fname = "3in1Image" Else fname = Trim(Mid(folderPath, InStrRev(folderPath, IO.Path.DirectorySeparatorChar) + 1))
             Else
                 If Lang_code = "04" Then MsgBox("未選取圖像資料", MsgBoxStyle.Information, "訊息")
                 If Lang_code = "04s" Then MsgBox("未选取图片资料", MsgBoxStyle.Information, "讯息")
@@ -180,9 +180,9 @@ Public Class Form6
                 Exit Sub
             End If
         Else
-            For Each ffname As ListViewItem In ExplorerStyleViewer.flvFiles.SelectedItems
+            For Each lviFile As ListViewItem In ExplorerStyleViewer.flvFiles.SelectedItems
                 ReDim Preserve fnames(xcount)
-                fnames(xcount) = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & ffname.Text
+                fnames(xcount) = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar & lviFile.Text
                 xcount = xcount + 1
             Next
             ' With nothing selected there is nothing to export, and no page is written.
@@ -194,9 +194,9 @@ Public Class Form6
             End If
             ' The trailing separator lets the same trimming give the folder itself, so the page is
             ' written into the shown folder and named after it.
-            xstr = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar
-            xPath = Mid(xstr, 1, InStrRev(xstr, IO.Path.DirectorySeparatorChar) - 1)
-            If InStrRev(xPath, IO.Path.DirectorySeparatorChar) = 0 Then fname = "3in1Image" Else fname = Trim(Mid(xPath, InStrRev(xPath, IO.Path.DirectorySeparatorChar) + 1))
+            filePath = ExplorerStyleViewer.dtvwDirectoryPath & IO.Path.DirectorySeparatorChar
+            folderPath = Mid(filePath, 1, InStrRev(filePath, IO.Path.DirectorySeparatorChar) - 1)
+            If InStrRev(folderPath, IO.Path.DirectorySeparatorChar) = 0 Then fname = "3in1Image" Else fname = Trim(Mid(folderPath, InStrRev(folderPath, IO.Path.DirectorySeparatorChar) + 1))
         End If
 
         Me.Tag = 1
@@ -204,7 +204,7 @@ Public Class Form6
 
         ' FileOpen in Output mode replaces any existing page of that name. File number 1 stays
         ' open until FileClose below.
-        FileOpen(1, xPath & IO.Path.DirectorySeparatorChar & fname & ".htm", OpenMode.Output)
+        FileOpen(1, folderPath & IO.Path.DirectorySeparatorChar & fname & ".htm", OpenMode.Output)
         Try
             PrintLine(1, "<table  BORDER=1 CELLSPACING=0 CELLPADDING=1 >")
             If Lang_code = "04" Then
@@ -413,7 +413,7 @@ Public Class Form6
             FileClose(1)
         End Try
         ' The page is opened with the system's default handler for .htm, and the form then closes.
-        Process.Start(xPath & IO.Path.DirectorySeparatorChar & fname & ".htm")
+        Process.Start(folderPath & IO.Path.DirectorySeparatorChar & fname & ".htm")
         Me.Close()
     End Sub
     ''' <summary>
