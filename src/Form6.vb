@@ -216,19 +216,19 @@ Public Class Form6
             If Lang_code <> "04" And Lang_code <> "04s" Then
                 Print(1, "<tr><td align=center>Filename</td>")
             End If
-            Dim xlst As String
-            Dim fst As String
-            For Each xlst In CheckedListBox1.CheckedItems
-                fst = Trim(xlst)
+            Dim item As String
+            Dim cellText As String
+            For Each item In CheckedListBox1.CheckedItems
+                cellText = Trim(item)
                 ' For "04", the header shows the text inside the parentheses. For "WinTitle(標題)" that
                 ' is "標題". Every other language shows the prefix, "WinTitle", including "04s".
-                If InStr(xlst, "(") = 0 Then fst = Trim(xlst) Else If Lang_code = "04" Then fst = Mid(xlst, InStr(xlst, "(") + 1, InStr(xlst, ")") - InStr(xlst, "(") - 1) Else fst = Mid(xlst, 1, InStr(xlst, "(") - 1)
-                Print(1, "<td align=center>" & fst & "</td>")
+                If InStr(item, "(") = 0 Then cellText = Trim(item) Else If Lang_code = "04" Then cellText = Mid(item, InStr(item, "(") + 1, InStr(item, ")") - InStr(item, "(") - 1) Else cellText = Mid(item, 1, InStr(item, "(") - 1)
+                Print(1, "<td align=center>" & cellText & "</td>")
             Next
-            For Each xlst In CheckedListBox2.CheckedItems
-                fst = Trim(xlst)
-                If InStr(xlst, "(") = 0 Then fst = Trim(xlst) Else If Lang_code = "04" Then fst = Mid(xlst, InStr(xlst, "(") + 1, InStr(xlst, ")") - InStr(xlst, "(") - 1) Else fst = Mid(xlst, 1, InStr(xlst, "(") - 1)
-                Print(1, "<td align=center>" & fst & "</td>")
+            For Each item In CheckedListBox2.CheckedItems
+                cellText = Trim(item)
+                If InStr(item, "(") = 0 Then cellText = Trim(item) Else If Lang_code = "04" Then cellText = Mid(item, InStr(item, "(") + 1, InStr(item, ")") - InStr(item, "(") - 1) Else cellText = Mid(item, 1, InStr(item, "(") - 1)
+                Print(1, "<td align=center>" & cellText & "</td>")
             Next
             PrintLine(1, "</tr>")
             For Each ffname As String In fnames
@@ -255,15 +255,15 @@ Public Class Form6
                     ' The src is the bare file name, so the thumbnails resolve only when the page sits
                     ' in the same folder as the images.
                     PrintLine(1, "<img src='" & HtmlText(Trim(Mid(mfile.fullname, InStrRev(mfile.fullname, IO.Path.DirectorySeparatorChar) + 1))) & "' width=" & OriginWidth & " height=120px border=0></td>")
-                    For Each xlst In CheckedListBox1.CheckedItems
-                        If xlst = "FileSize(大小)" Then
-                            fst = Metadatas("PixelXDimension").value & "x" & Metadatas("PixelYDimension").value & " " & Math.Round(mfile.length / 1000, 0) & "K"
-                        ElseIf xlst = "FNumber(光圈)" Then
+                    For Each item In CheckedListBox1.CheckedItems
+                        If item = "FileSize(大小)" Then
+                            cellText = Metadatas("PixelXDimension").value & "x" & Metadatas("PixelYDimension").value & " " & Math.Round(mfile.length / 1000, 0) & "K"
+                        ElseIf item = "FNumber(光圈)" Then
                             Dim FNumber As Double = 0.0
                             ' The aperture is rounded to one decimal. A missing value prints as 0.
                             If Trim(CStr(Metadatas("FNumber").value)) <> "" Then FNumber = Math.Round(CDbl(Metadatas("FNumber").value), 1)
-                            fst = CStr(FNumber)
-                        ElseIf xlst = "ExposureTime(快門)" Then
+                            cellText = CStr(FNumber)
+                        ElseIf item = "ExposureTime(快門)" Then
                             Dim Ctmp As String
                             Dim ExposureTime As Double = 0.0
                             Ctmp = Trim(Metadatas("ExposureTime").value)
@@ -278,22 +278,22 @@ Public Class Form6
                                     Ctmp = Ctmp & "s"
                                 End If
                             End If
-                            fst = Ctmp
-                        ElseIf InStr(xlst, "(") = 0 Then
-                            fst = Metadatas(Trim(xlst)).value
+                            cellText = Ctmp
+                        ElseIf InStr(item, "(") = 0 Then
+                            cellText = Metadatas(Trim(item)).value
                         Else
                             ' The metadata key is the item text before "(". For example,
                             ' "WinSubject(主旨)" reads "WinSubject".
-                            fst = Metadatas(Mid(xlst, 1, InStr(xlst, "(") - 1)).value
+                            cellText = Metadatas(Mid(item, 1, InStr(item, "(") - 1)).value
                         End If
                         ' Quotes are doubled, and a value holding a quote or comma is wrapped in
                         ' quotes. HtmlText then turns those quotes into &quot;.
-                        If InStr(fst, Chr(34)) <> 0 Then fst = Replace(fst, Chr(34), Chr(34) & Chr(34))
-                        If InStr(fst, Chr(34)) <> 0 Or InStr(fst, ",") <> 0 Then fst = Chr(34) & fst & Chr(34)
+                        If InStr(cellText, Chr(34)) <> 0 Then cellText = Replace(cellText, Chr(34), Chr(34) & Chr(34))
+                        If InStr(cellText, Chr(34)) <> 0 Or InStr(cellText, ",") <> 0 Then cellText = Chr(34) & cellText & Chr(34)
                         ' Camera property cells end with &nbsp;, while catalogue cells do not. An
                         ' empty value gives a cell holding only &nbsp;, which keeps the column
                         ' aligned.
-                        If Trim(fst) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(fst)) + "&nbsp;</td>")
+                        If Trim(cellText) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(cellText)) + "&nbsp;</td>")
                     Next
                     Dim xml, List As Object
                     xml = CreateObject("MSXML2.DOMDocument")
@@ -313,96 +313,96 @@ Public Class Form6
                     ' .xml file is not read.
                     If xml.Load(List) Then
                         xData2 = "Y"
-                        For Each xlst In CheckedListBox2.CheckedItems
+                        For Each item In CheckedListBox2.CheckedItems
                             xData1 = ""
                             ' Each list item is mapped to a fixed Field id. All matching non-blank
                             ' nodes are trimmed and joined with no separator. An item with no mapping
                             ' gives an empty cell.
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "event" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Event']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "event" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Event']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "description" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Description']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "description" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Description']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "people" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='PersonName']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "people" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='PersonName']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "start_date" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "start_date" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "end_date" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Even End Date']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "end_date" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Even End Date']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "location_tzuchi" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Tzu Chi Offices']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "location_tzuchi" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Tzu Chi Offices']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "location" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "location" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "location_other" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "location_other" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "keyword" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Keywords']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "keyword" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Keywords']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "image_subject" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='By Region']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "image_subject" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='By Region']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "photographer" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "photographer" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "provider" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "provider" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            If Mid(xlst, 1, InStr(xlst, "(") - 1) = "remark" Then
-                                For Each item3 In xml.selectNodes("/PhotographData/Field[@id='Notes']")
-                                    If Trim(item3.Text) <> "" Then xData1 = xData1 & Trim(item3.Text)
+                            If Mid(item, 1, InStr(item, "(") - 1) = "remark" Then
+                                For Each node In xml.selectNodes("/PhotographData/Field[@id='Notes']")
+                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
                                 Next
                             End If
-                            fst = CStr(xData1)
-                            If InStr(fst, Chr(34)) <> 0 Then fst = Replace(fst, Chr(34), Chr(34) & Chr(34))
-                            If InStr(fst, Chr(34)) <> 0 Or InStr(fst, ",") <> 0 Then fst = Chr(34) & fst & Chr(34)
-                            If Trim(fst) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(fst)) + "</td>")
+                            cellText = CStr(xData1)
+                            If InStr(cellText, Chr(34)) <> 0 Then cellText = Replace(cellText, Chr(34), Chr(34) & Chr(34))
+                            If InStr(cellText, Chr(34)) <> 0 Or InStr(cellText, ",") <> 0 Then cellText = Chr(34) & cellText & Chr(34)
+                            If Trim(cellText) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(cellText)) + "</td>")
                         Next
                     End If
                     Dim xData As Object
                     xData = ""
                     If xData2 <> "Y" And xml.Load(jpgxml) Then
-                        For Each xlst In CheckedListBox2.CheckedItems
+                        For Each item In CheckedListBox2.CheckedItems
                             xData = ""
                             ' In the .xml file the column name is the item text before "(". For
                             ' example, "start_date(事件日期_起)" selects column[@name='start_date'].
-                            For Each item3 In xml.selectNodes("/axm/table/column[@name='" & Mid(xlst, 1, InStr(xlst, "(") - 1) & "']")
-                                If Trim(item3.Text) <> "" Then xData = xData & Trim(item3.Text)
+                            For Each node In xml.selectNodes("/axm/table/column[@name='" & Mid(item, 1, InStr(item, "(") - 1) & "']")
+                                If Trim(node.Text) <> "" Then xData = xData & Trim(node.Text)
                             Next
-                            fst = CStr(xData)
-                            If InStr(fst, Chr(34)) <> 0 Then fst = Replace(fst, Chr(34), Chr(34) & Chr(34))
-                            If InStr(fst, Chr(34)) <> 0 Or InStr(fst, ",") <> 0 Then fst = Chr(34) & fst & Chr(34)
-                            If Trim(fst) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(fst)) + "</td>")
+                            cellText = CStr(xData)
+                            If InStr(cellText, Chr(34)) <> 0 Then cellText = Replace(cellText, Chr(34), Chr(34) & Chr(34))
+                            If InStr(cellText, Chr(34)) <> 0 Or InStr(cellText, ",") <> 0 Then cellText = Chr(34) & cellText & Chr(34)
+                            If Trim(cellText) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(cellText)) + "</td>")
                         Next
                     End If
                 End If
