@@ -295,111 +295,111 @@ Public Class Form6
                         ' aligned.
                         If Trim(cellText) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(cellText)) + "&nbsp;</td>")
                     Next
-                    Dim xml, List As Object
+                    Dim xml, metaFile As Object
                     xml = CreateObject("MSXML2.DOMDocument")
                     xml.async = False
                     xml.resolveExternals = False
                     xml.setProperty("ServerHTTPRequest", True)
                     Dim jpgxml As Object
-                    Dim xData1, xData2 As Object
+                    Dim metaText, metaLoaded As Object
                     ' Two sidecar files are possible. One is "<name>.<ext>.meta" with
                     ' /PhotographData/Field elements. The other is "<name>.xml" with /axm/table/column
                     ' elements.
                     jpgxml = Trim(Mid(mfile.fullname, 1, InStrRev(mfile.fullname, ".") - 1)) & ".xml"
-                    List = mfile.fullname + ".meta"
-                    xData1 = ""
-                    xData2 = ""
-                    ' The .meta file has priority. xData2 = "Y" marks that it loaded, and then the
+                    metaFile = mfile.fullname + ".meta"
+                    metaText = ""
+                    metaLoaded = ""
+                    ' The .meta file has priority. metaLoaded = "Y" marks that it loaded, and then the
                     ' .xml file is not read.
-                    If xml.Load(List) Then
-                        xData2 = "Y"
+                    If xml.Load(metaFile) Then
+                        metaLoaded = "Y"
                         For Each item In CheckedListBox2.CheckedItems
-                            xData1 = ""
+                            metaText = ""
                             ' Each list item is mapped to a fixed Field id. All matching non-blank
                             ' nodes are trimmed and joined with no separator. An item with no mapping
                             ' gives an empty cell.
                             If Mid(item, 1, InStr(item, "(") - 1) = "event" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Event']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "description" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Description']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "people" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='PersonName']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "start_date" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "end_date" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Even End Date']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "location_tzuchi" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Tzu Chi Offices']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "location" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "location_other" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "keyword" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Keywords']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "image_subject" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='By Region']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "photographer" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "provider" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
                             If Mid(item, 1, InStr(item, "(") - 1) = "remark" Then
                                 For Each node In xml.selectNodes("/PhotographData/Field[@id='Notes']")
-                                    If Trim(node.Text) <> "" Then xData1 = xData1 & Trim(node.Text)
+                                    If Trim(node.Text) <> "" Then metaText = metaText & Trim(node.Text)
                                 Next
                             End If
-                            cellText = CStr(xData1)
+                            cellText = CStr(metaText)
                             If InStr(cellText, Chr(34)) <> 0 Then cellText = Replace(cellText, Chr(34), Chr(34) & Chr(34))
                             If InStr(cellText, Chr(34)) <> 0 Or InStr(cellText, ",") <> 0 Then cellText = Chr(34) & cellText & Chr(34)
                             If Trim(cellText) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(cellText)) + "</td>")
                         Next
                     End If
-                    Dim xData As Object
-                    xData = ""
-                    If xData2 <> "Y" And xml.Load(jpgxml) Then
+                    Dim xmlText As Object
+                    xmlText = ""
+                    If metaLoaded <> "Y" And xml.Load(jpgxml) Then
                         For Each item In CheckedListBox2.CheckedItems
-                            xData = ""
+                            xmlText = ""
                             ' In the .xml file the column name is the item text before "(". For
                             ' example, "start_date(事件日期_起)" selects column[@name='start_date'].
                             For Each node In xml.selectNodes("/axm/table/column[@name='" & Mid(item, 1, InStr(item, "(") - 1) & "']")
-                                If Trim(node.Text) <> "" Then xData = xData & Trim(node.Text)
+                                If Trim(node.Text) <> "" Then xmlText = xmlText & Trim(node.Text)
                             Next
-                            cellText = CStr(xData)
+                            cellText = CStr(xmlText)
                             If InStr(cellText, Chr(34)) <> 0 Then cellText = Replace(cellText, Chr(34), Chr(34) & Chr(34))
                             If InStr(cellText, Chr(34)) <> 0 Or InStr(cellText, ",") <> 0 Then cellText = Chr(34) & cellText & Chr(34)
                             If Trim(cellText) = "" Then Print(1, "<td>&nbsp;</td>") Else Print(1, "<td>" + Unicode_Big5(HtmlText(cellText)) + "</td>")
