@@ -264,21 +264,21 @@ Public Class Form6
                             If Trim(CStr(Metadatas("FNumber").value)) <> "" Then FNumber = Math.Round(CDbl(Metadatas("FNumber").value), 1)
                             cellText = CStr(FNumber)
                         ElseIf item = "ExposureTime(快門)" Then
-                            Dim Ctmp As String
+                            Dim ExposureText As String
                             Dim ExposureTime As Double = 0.0
-                            Ctmp = Trim(Metadatas("ExposureTime").value)
-                            If Ctmp <> "" Then
+                            ExposureText = Trim(Metadatas("ExposureTime").value)
+                            If ExposureText <> "" Then
                                 ExposureTime = Metadatas("ExposureTime").value
                                 ' An exposure under one second is shown as a reciprocal: 0.004 becomes
                                 ' "1/250s". One second or longer keeps the raw text with "s" appended.
                                 If ExposureTime < 1 And ExposureTime <> 0 Then
                                     ExposureTime = Math.Round(1 / ExposureTime, 0)
-                                    Ctmp = "1/" & CStr(ExposureTime) & "s"
+                                    ExposureText = "1/" & CStr(ExposureTime) & "s"
                                 Else
-                                    Ctmp = Ctmp & "s"
+                                    ExposureText = ExposureText & "s"
                                 End If
                             End If
-                            cellText = Ctmp
+                            cellText = ExposureText
                         ElseIf InStr(item, "(") = 0 Then
                             cellText = Metadatas(Trim(item)).value
                         Else
