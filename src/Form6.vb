@@ -426,36 +426,36 @@ Public Class Form6
     End Function
     'unicode轉big5
     Public Function Unicode_Big5(ByVal str) As Object
-        Dim Str_length As Object
-        Dim Big5ss As Object = ""
-        Dim asciis As Object
+        Dim CharPos As Object
+        Dim Big5Str As Object = ""
+        Dim KeepAsIs As Object
         Dim AscCode As Object
         ' Printable ASCII (32-126) is copied as it is.
-        For Str_length = 1 To Len(str)
-            AscCode = Asc(Mid(str, Str_length, 1))
-            asciis = (AscCode >= 32 And AscCode <= 126)
-            AscCode = Asc(Mid(str, Str_length, 1))
+        For CharPos = 1 To Len(str)
+            AscCode = Asc(Mid(str, CharPos, 1))
+            KeepAsIs = (AscCode >= 32 And AscCode <= 126)
+            AscCode = Asc(Mid(str, CharPos, 1))
             ' Characters whose Asc value falls in these two signed double-byte ranges of the ANSI
             ' code page are also copied as they are. Every other character becomes a numeric
             ' reference &#n;.
-            If Not (asciis) Then asciis = (AscCode >= -23488 And AscCode <= -14722)
-            If Not (asciis) Then asciis = (AscCode >= -14016 And AscCode <= -1579)
+            If Not (KeepAsIs) Then KeepAsIs = (AscCode >= -23488 And AscCode <= -14722)
+            If Not (KeepAsIs) Then KeepAsIs = (AscCode >= -14016 And AscCode <= -1579)
             ' Asc gives 63 for a character the code page cannot map. Such a character is written
             ' as a reference unless it really is "?".
-            If Asc(Mid(str, Str_length, 1)) = 63 And Not (Mid(str, Str_length, 1) = "?") Then asciis = False
-            If Not (asciis) Then
+            If Asc(Mid(str, CharPos, 1)) = 63 And Not (Mid(str, CharPos, 1) = "?") Then KeepAsIs = False
+            If Not (KeepAsIs) Then
                 ' A negative AscW is shifted by 65536, so the reference holds the unsigned UTF-16
                 ' code unit.
-                If AscW(Mid(str, Str_length, 1)) < 0 Then
-                    Big5ss = Big5ss & "&#" & AscW(Mid(str, Str_length, 1)) + 65536 & ";"
+                If AscW(Mid(str, CharPos, 1)) < 0 Then
+                    Big5Str = Big5Str & "&#" & AscW(Mid(str, CharPos, 1)) + 65536 & ";"
                 Else
-                    Big5ss = Big5ss & "&#" & AscW(Mid(str, Str_length, 1)) & ";"
+                    Big5Str = Big5Str & "&#" & AscW(Mid(str, CharPos, 1)) & ";"
                 End If
             Else
-                Big5ss = Big5ss & Mid(str, Str_length, 1)
+                Big5Str = Big5Str & Mid(str, CharPos, 1)
             End If
         Next
-        Return Big5ss
+        Return Big5Str
     End Function
 
 End Class
