@@ -116,7 +116,7 @@ Public Class Form5
                 Dim File As Object
                 Dim meta As Object
                 Dim sField As String
-                Dim xmlJPEG As Object
+                Dim exif As Object
                 Dim xmlFilename As Object
                 Dim XmlDoc As Object
                 Dim nodes As Object
@@ -129,7 +129,7 @@ Public Class Form5
                 ' below.
                 If LCase(File.extension) = ".jpg" Or LCase(File.extension) = ".gif" Or LCase(File.extension) = ".tif" Or LCase(File.extension) = ".png" Then
 
-                    xmlJPEG = oASPJPEG.OpenInfo(current_selection)
+                    exif = oASPJPEG.OpenInfo(current_selection)
                     Print(1, Trim(Mid(File.fullname, InStrRev(File.fullname, IO.Path.DirectorySeparatorChar) + 1)))
 
                     For Each value As String In CheckedListBox1.CheckedItems
@@ -139,20 +139,20 @@ Public Class Form5
                         If value = "FileSize(大小)" Then
                             ' Builds the size column, e.g. 4000 by 3000 pixels and 2,457,300 bytes
                             ' give "4000x3000 2457K". The divisor is 1000, not 1024.
-                            sField = xmlJPEG("PixelXDimension").value & "x" & xmlJPEG("PixelYDimension").value & " " & Math.Round(File.length / 1000, 0) & "K"
+                            sField = exif("PixelXDimension").value & "x" & exif("PixelYDimension").value & " " & Math.Round(File.length / 1000, 0) & "K"
                         ElseIf value = "FNumber(光圈)" Then
                             Dim Fnum As Double = 0
-                            If Trim(xmlJPEG("FNumber").value) <> "" Then
+                            If Trim(exif("FNumber").value) <> "" Then
                                 ' Rounded to one decimal, e.g. 2.8000 gives 2.8. An empty tag gives 0.
-                                Fnum = Math.Round(CDbl(xmlJPEG("FNumber").value), 1)
+                                Fnum = Math.Round(CDbl(exif("FNumber").value), 1)
                             End If
                             sField = Fnum
                         ElseIf value = "ExposureTime(快門)" Or value = "ExposureTime(快门)" Then
                             Dim exptime As String
                             Dim exptime_value As Double = 0
-                            exptime = Trim(xmlJPEG("ExposureTime").value)
+                            exptime = Trim(exif("ExposureTime").value)
                             If exptime <> "" Then
-                                exptime_value = xmlJPEG("ExposureTime").value
+                                exptime_value = exif("ExposureTime").value
                                 ' Times under one second become a reciprocal, e.g. 0.008 gives 1/125s.
                                 ' Zero is kept out of the division and, like values of 1 or more,
                                 ' keeps its raw text plus "s", e.g. "2" gives "2s".
@@ -169,9 +169,9 @@ Public Class Form5
                         ElseIf InStr(value, "(") = 0 Then
                             ' The tag name is the item text before "(" or the trimmed item, so list
                             ' items must be spelled as AspJpeg tag names.
-                            sField = xmlJPEG(Trim(value)).value
+                            sField = exif(Trim(value)).value
                         Else
-                            sField = xmlJPEG(Mid(value, 1, InStr(value, "(") - 1)).value
+                            sField = exif(Mid(value, 1, InStr(value, "(") - 1)).value
                         End If
 
                         ' Quotes are doubled before the wrap test, so a value with a quote is both
