@@ -55,8 +55,8 @@ Partial Public Class Form7
         ' String throws InvalidCastException. The items are only ever set to strings in
         ' Form7_Load.
         Dim c As Integer = 0
-        Dim i As String
-        For Each i In Me.CheckedListBox1.Items
+        Dim item As String
+        For Each item In Me.CheckedListBox1.Items
             c = c + 1
         Next
 
@@ -66,7 +66,7 @@ Partial Public Class Form7
 
         c = 0
 
-        For Each i In Me.CheckedListBox2.Items
+        For Each item In Me.CheckedListBox2.Items
             c = c + 1
         Next
 
@@ -86,8 +86,8 @@ Partial Public Class Form7
     ''' </summary>
     Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
         Dim c As Integer = 0
-        Dim i As String
-        For Each i In Me.CheckedListBox1.Items
+        Dim item As String
+        For Each item In Me.CheckedListBox1.Items
             c = c + 1
         Next
 
@@ -97,7 +97,7 @@ Partial Public Class Form7
         Next
 
         c = 0
-        For Each i In Me.CheckedListBox2.Items
+        For Each item In Me.CheckedListBox2.Items
             c = c + 1
         Next
 
@@ -111,8 +111,8 @@ Partial Public Class Form7
     ''' </summary>
     Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged
         Dim c As Integer = 0
-        Dim i As String
-        For Each i In Me.CheckedListBox1.Items
+        Dim item As String
+        For Each item In Me.CheckedListBox1.Items
             c = c + 1
         Next
 
@@ -122,7 +122,7 @@ Partial Public Class Form7
         Next
 
         c = 0
-        For Each i In Me.CheckedListBox2.Items
+        For Each item In Me.CheckedListBox2.Items
             c = c + 1
         Next
 
