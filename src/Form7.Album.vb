@@ -32,7 +32,7 @@ Partial Public Class Form7
         Dim metaFile, metaLoaded, xmlFile, strPhotographer As String
         ' One AspJpeg object handles every photo in turn. Each open replaces the image it
         ' holds.
-        Dim sasplugin As Object = New ASPJPEGLib.ASPJpegClass
+        Dim myASPJPEG As Object = New ASPJPEGLib.ASPJpegClass
         Dim FileSystemObject1
         FileSystemObject1 = New FileIO.FileSystem
         Dim fullname As String
@@ -384,42 +384,42 @@ Partial Public Class Form7
             Dim rotated As String
             Dim tmpWidth As Integer
             imgFile = FileSystemObject1.Getfileinfo(fname)
-            imgexif = sasplugin.OpenInfo(fname)
-            sasplugin.open(fname)
-            imgW = sasplugin.OriginalWidth
-            imgH = sasplugin.OriginalHeight
+            imgexif = myASPJPEG.OpenInfo(fname)
+            myASPJPEG.open(fname)
+            imgW = myASPJPEG.OriginalWidth
+            imgH = myASPJPEG.OriginalHeight
             ' The image is downscaled only when its longer side exceeds the limit, and the
             ' aspect ratio is kept. With a limit of 800 a 3000 × 2000 photo becomes 800 ×
             ' 533.33. A square photo takes the height branch with the same result.
             If imgW > imgH Then
                 If imgW > wArray(0) Then
-                    sasplugin.Width = wArray(0)
-                    sasplugin.Height = imgH * wArray(0) / imgW
+                    myASPJPEG.Width = wArray(0)
+                    myASPJPEG.Height = imgH * wArray(0) / imgW
                 End If
             Else
                 If imgH > wArray(0) Then
-                    sasplugin.Height = wArray(0)
-                    sasplugin.Width = imgW * wArray(0) / imgH
+                    myASPJPEG.Height = wArray(0)
+                    myASPJPEG.Width = imgW * wArray(0) / imgH
                 End If
             End If
 
             ' A non-numeric quality text gives Val = 0.
-            sasplugin.Quality = Val(ComboBox5.Text)
+            myASPJPEG.Quality = Val(ComboBox5.Text)
 
             ' EXIF orientation 8 needs a quarter turn counter-clockwise and 6 a quarter turn
             ' clockwise. Other values are saved as stored.
             If Trim(imgexif("Orientation").value) = "8" Then
-                sasplugin.RotateL()
+                myASPJPEG.RotateL()
             End If
 
             If Trim(imgexif("Orientation").value) = "6" Then
-                sasplugin.RotateR()
+                myASPJPEG.RotateR()
             End If
 
             ' A GUID name in the temp folder keeps each photo's resized copy separate from
             ' earlier runs and from other photos.
             strImagefile = IO.Path.GetTempPath() & System.Guid.NewGuid().ToString & ".jpg"
-            sasplugin.Save(strImagefile)
+            myASPJPEG.Save(strImagefile)
             rotated = "N"
 
             If Trim(imgexif("Orientation").value) = "6" Or Trim(imgexif("Orientation").value) = "8" Then
@@ -909,33 +909,33 @@ Partial Public Class Form7
                 Dim rotated As String
                 Dim tmpWidth As Integer
                 imgCount = imgCount + 1
-                imgexif = sasplugin.OpenInfo(fname)
-                sasplugin.open(fname)
-                imgW = sasplugin.OriginalWidth
-                imgH = sasplugin.OriginalHeight
+                imgexif = myASPJPEG.OpenInfo(fname)
+                myASPJPEG.open(fname)
+                imgW = myASPJPEG.OriginalWidth
+                imgH = myASPJPEG.OriginalHeight
                 If imgW > imgH Then
                     If imgW > wArray(0) Then
-                        sasplugin.Width = wArray(0)
-                        sasplugin.Height = imgH * wArray(0) / imgW
+                        myASPJPEG.Width = wArray(0)
+                        myASPJPEG.Height = imgH * wArray(0) / imgW
                     End If
                 Else
                     If imgH > wArray(0) Then
-                        sasplugin.Height = wArray(0)
-                        sasplugin.Width = imgW * wArray(0) / imgH
+                        myASPJPEG.Height = wArray(0)
+                        myASPJPEG.Width = imgW * wArray(0) / imgH
                     End If
                 End If
-                sasplugin.Quality = Val(ComboBox5.Text)
+                myASPJPEG.Quality = Val(ComboBox5.Text)
 
                 If Trim(imgexif("Orientation").value) = "8" Then
-                    sasplugin.RotateL()
+                    myASPJPEG.RotateL()
                 End If
 
                 If Trim(imgexif("Orientation").value) = "6" Then
-                    sasplugin.RotateR()
+                    myASPJPEG.RotateR()
                 End If
 
                 strImagefile = IO.Path.GetTempPath() & System.Guid.NewGuid().ToString & ".jpg"
-                sasplugin.Save(strImagefile)
+                myASPJPEG.Save(strImagefile)
                 ' strNewPage only becomes "Y" when a break is inserted just below. The first
                 ' photo never triggers a break, so checks that mean "top of a page" also test
                 ' imgCount = 1.
