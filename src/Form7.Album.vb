@@ -75,13 +75,13 @@ Partial Public Class Form7
         End If
 
         Me.Tag = 1
-        Dim mmmm, oColumnNode, nodeList
+        Dim XmlDoc, oColumnNode, nodeList
         ' With async off, Load blocks and its True/False result tells whether the sidecar file
         ' was read. One DOM object is reloaded for every sidecar file.
-        mmmm = CreateObject("MSXML2.DOMDocument")
-        mmmm.async = False
-        mmmm.resolveExternals = False
-        mmmm.setProperty("ServerHTTPRequest", True)
+        XmlDoc = CreateObject("MSXML2.DOMDocument")
+        XmlDoc.async = False
+        XmlDoc.resolveExternals = False
+        XmlDoc.setProperty("ServerHTTPRequest", True)
         ' Each click starts a new Word instance and keeps it visible while the document is
         ' built.
         Dim wdApp As New Word.Application
@@ -558,15 +558,15 @@ Partial Public Class Form7
             strPhotographer = ""
             ' The .meta file wins for the photo named in TextBox12. The .xml file is read only
             ' when the .meta file fails to load.
-            If mmmm.Load(metaFile) Then
+            If XmlDoc.Load(metaFile) Then
                 metaLoaded = "Y"
                 ' Every matching node is visited and the last non-empty one wins.
-                nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
+                nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
                 For Each oColumnNode In nodeList
                     If Trim(oColumnNode.Text) <> "" Then strPhotographer = Trim(oColumnNode.Text)
                 Next
 
-                nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
+                nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
                 For Each oColumnNode In nodeList
                     ' Only the text after the last "/" is kept, so "A/B/C" gives "C". A value
                     ' with no "/" is kept whole.
@@ -574,13 +574,13 @@ Partial Public Class Form7
                 Next
             End If
 
-            If metaLoaded <> "Y" And mmmm.Load(xmlFile) Then
-                nodeList = mmmm.selectNodes("/axm/table/column[@name='photographer']")
+            If metaLoaded <> "Y" And XmlDoc.Load(xmlFile) Then
+                nodeList = XmlDoc.selectNodes("/axm/table/column[@name='photographer']")
                 For Each oColumnNode In nodeList
                     If Trim(oColumnNode.Text) <> "" Then strPhotographer = Trim(oColumnNode.Text)
                 Next
 
-                nodeList = mmmm.selectNodes("/axm/table/column[@name='location']")
+                nodeList = XmlDoc.selectNodes("/axm/table/column[@name='location']")
                 For Each oColumnNode In nodeList
                     If Trim(oColumnNode.Text) <> "" Then strLocation = Trim(Mid(oColumnNode.Text, InStrRev(oColumnNode.Text, "/") + 1))
                 Next
@@ -720,7 +720,7 @@ Partial Public Class Form7
             Next
 
             metaLoaded = ""
-            If mmmm.Load(metaFile) Then
+            If XmlDoc.Load(metaFile) Then
                 metaLoaded = "Y"
                 For Each itemChecked As String In CheckedListBox2.CheckedItems
 
@@ -728,91 +728,91 @@ Partial Public Class Form7
                     ' file. A key with no mapping adds nothing from that file. In the .xml
                     ' file the key is used directly as the column name.
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "event" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Event']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Event']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "description" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Description']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Description']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "people" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='PersonName']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='PersonName']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "start_date" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "end_date" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Even End Date']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Even End Date']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "location_solvolia" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Tzu Chi Offices']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Tzu Chi Offices']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "location" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "location_other" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "keyword" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Keywords']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Keywords']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "image_subject" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='By Region']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='By Region']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "photographer" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "provider" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
                     End If
 
                     If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "remark" Then
-                        nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Notes']")
+                        nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Notes']")
                         For Each oColumnNode In nodeList
                             If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                         Next
@@ -820,11 +820,11 @@ Partial Public Class Form7
                 Next
             End If
 
-            If metaLoaded <> "Y" And mmmm.Load(xmlFile) Then
+            If metaLoaded <> "Y" And XmlDoc.Load(xmlFile) Then
                 For Each itemChecked As String In CheckedListBox2.CheckedItems
                     ' The key is inserted between single quotes in the XPath. A key containing
                     ' an apostrophe breaks the query.
-                    nodeList = mmmm.selectNodes("/axm/table/column[@name='" & Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) & "']")
+                    nodeList = XmlDoc.selectNodes("/axm/table/column[@name='" & Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) & "']")
                     For Each oColumnNode In nodeList
                         strValue = Trim(oColumnNode.Text)
                         If strValue <> "" Then strInfo = strInfo & strValue & Chr(11)
@@ -1117,25 +1117,25 @@ Partial Public Class Form7
                 ' In the photo loop the .xml file is read first and the .meta file second. A
                 ' non-empty .meta value overwrites the .xml one. For the photo named in
                 ' TextBox12 only one of the two files is used.
-                If mmmm.Load(xmlFile) Then
-                    nodeList = mmmm.selectNodes("/axm/table/column[@name='photographer']")
+                If XmlDoc.Load(xmlFile) Then
+                    nodeList = XmlDoc.selectNodes("/axm/table/column[@name='photographer']")
                     For Each oColumnNode In nodeList
                         If Trim(oColumnNode.Text) <> "" Then strPhotographer = Trim(oColumnNode.Text)
                     Next
 
-                    nodeList = mmmm.selectNodes("/axm/table/column[@name='location']")
+                    nodeList = XmlDoc.selectNodes("/axm/table/column[@name='location']")
                     For Each oColumnNode In nodeList
                         If Trim(oColumnNode.Text) <> "" Then strLocation = Trim(Mid(oColumnNode.Text, InStrRev(oColumnNode.Text, "/") + 1))
                     Next
                 End If
 
-                If mmmm.Load(metaFile) Then
-                    nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
+                If XmlDoc.Load(metaFile) Then
+                    nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
                     For Each oColumnNode In nodeList
                         If Trim(oColumnNode.Text) <> "" Then strPhotographer = Trim(oColumnNode.Text)
                     Next
 
-                    nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
+                    nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
                     For Each oColumnNode In nodeList
                         If Trim(oColumnNode.Text) <> "" Then strLocation = Trim(Mid(oColumnNode.Text, InStrRev(oColumnNode.Text, "/") + 1))
                     Next
@@ -1246,9 +1246,9 @@ Partial Public Class Form7
                     If strValue <> "" Then strInfo = strInfo & strValue & Chr(11)
                 Next
 
-                If Not mmmm.Load(metaFile) And mmmm.Load(xmlFile) Then
+                If Not XmlDoc.Load(metaFile) And XmlDoc.Load(xmlFile) Then
                     For Each itemChecked As String In CheckedListBox2.CheckedItems
-                        nodeList = mmmm.selectNodes("/axm/table/column[@name='" & Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) & "']")
+                        nodeList = XmlDoc.selectNodes("/axm/table/column[@name='" & Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) & "']")
                         For Each oColumnNode In nodeList
                             strValue = Trim(oColumnNode.Text)
                             If strValue <> "" Then strInfo = strInfo & strValue & Chr(11)
@@ -1256,95 +1256,95 @@ Partial Public Class Form7
                     Next
                 End If
 
-                If mmmm.Load(metaFile) Then
+                If XmlDoc.Load(metaFile) Then
                     For Each itemChecked As String In CheckedListBox2.CheckedItems
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "event" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Event']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Event']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "description" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Description']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Description']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "people" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='PersonName']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='PersonName']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "start_date" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Event Date (Start)']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "end_date" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Even End Date']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Even End Date']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "location_solvolia" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Tzu Chi Offices']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Tzu Chi Offices']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "location" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Occurrence location (general location)']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "location_other" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Location occur (General Other)']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "keyword" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Keywords']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Keywords']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "image_subject" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='By Region']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='By Region']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "photographer" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Source Information (photographer)']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "provider" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Sources of information (provider / company name)']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
                         End If
 
                         If Mid(itemChecked, 1, InStr(itemChecked, "(") - 1) = "remark" Then
-                            nodeList = mmmm.selectNodes("/PhotographData/Field[@id='Notes']")
+                            nodeList = XmlDoc.selectNodes("/PhotographData/Field[@id='Notes']")
                             For Each oColumnNode In nodeList
                                 If Trim(oColumnNode.Text) <> "" Then strInfo = strInfo & Trim(oColumnNode.Text) & Chr(11)
                             Next
