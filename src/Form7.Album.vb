@@ -39,7 +39,7 @@ Partial Public Class Form7
         fullname = ""
         Dim arrfile(0) As String
         Dim jj As Integer = 0
-        Dim PN, BL, PGN, XY As String
+        Dim strDateLabel, strNoLabel, strLocationLabel, strPhotographerLabel As String
         Dim partDate, partNo, partLocation, partAuthor, strMark As String
         ' With Tag equal to 1 the photos come from the file dialog. Otherwise they are the
         ' items selected in the explorer view. Tag is set to 1 below, so later clicks on this
@@ -352,10 +352,10 @@ Partial Public Class Form7
         ' The photo named in TextBox12 is laid out first, alone, and followed by a break. The
         ' selected photos then start on the next page.
         fname = Trim(TextBox12.Text)
-        PN = "日期："
-        BL = "編號："
-        PGN = "地點："
-        XY = "攝影者："
+        strDateLabel = "日期："
+        strNoLabel = "編號："
+        strLocationLabel = "地點："
+        strPhotographerLabel = "攝影者："
         partDate = ""
         partNo = ""
         partLocation = ""
@@ -363,17 +363,17 @@ Partial Public Class Form7
         strMark = ""
 
         If Lang_code = "04s" Then
-            PN = "日期："
-            BL = "编号："
-            PGN = "地点："
-            XY = "摄影者："
+            strDateLabel = "日期："
+            strNoLabel = "编号："
+            strLocationLabel = "地点："
+            strPhotographerLabel = "摄影者："
         End If
 
         If Lang_code <> "04" And Lang_code <> "04s" Then
-            PN = "Date:"
-            BL = "No:"
-            PGN = "Location:"
-            XY = "Photographer:"
+            strDateLabel = "Date:"
+            strNoLabel = "No:"
+            strLocationLabel = "Location:"
+            strPhotographerLabel = "Photographer:"
         End If
 
         ' This test looks for the extension anywhere in the lowercased text, so ".tif" also
@@ -597,7 +597,7 @@ Partial Public Class Form7
             ' EXIF DateTimeOriginal has the form "YYYY:MM:DD HH:MM:SS". The first 10
             ' characters with ":" replaced give "YYYY/MM/DD". A missing date leaves only the
             ' label.
-            If CheckBox6.Checked = True Then partDate = strMark & PN & Replace(Mid(Trim(imgexif("DateTimeOriginal").value), 1, 10), ":", "/") & "  "
+            If CheckBox6.Checked = True Then partDate = strMark & strDateLabel & Replace(Mid(Trim(imgexif("DateTimeOriginal").value), 1, 10), ":", "/") & "  "
             If CheckBox8.Checked = True Then
                 ' Replace removes every occurrence of the extension text in the file name, not
                 ' just the one at the end. It is case-sensitive and uses the extension exactly
@@ -609,20 +609,20 @@ Partial Public Class Form7
                     ' negative-coded characters are dropped from the number.
                     If Asc(Mid(partNo, idx, 1)) > 0 Then strNoChars = strNoChars & Mid(partNo, idx, 1)
                 Next
-                partNo = strMark & BL & strNoChars & "  "
+                partNo = strMark & strNoLabel & strNoChars & "  "
             Else
-                partNo = strMark & BL & Replace(Mid(fname, InStrRev(fname, IO.Path.DirectorySeparatorChar) + 1), imgFile.extension, "") & "  "
+                partNo = strMark & strNoLabel & Replace(Mid(fname, InStrRev(fname, IO.Path.DirectorySeparatorChar) + 1), imgFile.extension, "") & "  "
             End If
 
             ' A location typed in TextBox11 overrides the one read from the sidecar files for
             ' every photo.
             If Trim(TextBox11.Text) <> "" Then
-                partLocation = strMark & PGN & Trim(TextBox11.Text) & "  "
+                partLocation = strMark & strLocationLabel & Trim(TextBox11.Text) & "  "
             Else
-                partLocation = strMark & PGN & strLocation & "  "
+                partLocation = strMark & strLocationLabel & strLocation & "  "
             End If
 
-            If ComboBox6.Text = "慈發處" And Trim(partLocation) = "" Then partLocation = strMark & PGN & "      "
+            If ComboBox6.Text = "慈發處" And Trim(partLocation) = "" Then partLocation = strMark & strLocationLabel & "      "
             ' In the "訪視2" layout the location carries no label or marker. It is left out of
             ' the caption and typed as its own bulleted line further down.
             If ComboBox6.Text = "訪視2" Then
@@ -642,7 +642,7 @@ Partial Public Class Form7
                     Asc("z")))) Then strAuthorChars = strAuthorChars & Mid(strAuthor, idx, 1)
             Next
 
-            If CheckBox7.Checked = True Then partAuthor = strMark & XY & strAuthorChars & "  "
+            If CheckBox7.Checked = True Then partAuthor = strMark & strPhotographerLabel & strAuthorChars & "  "
             ' Caption part order depends on the layout in ComboBox6. The default is date,
             ' number, location, photographer. "訪視1" puts location first and number last. "訪視2"
             ' leaves location out.
@@ -1149,25 +1149,25 @@ Partial Public Class Form7
 
                 If ComboBox6.Text = "慈發處" Then strMark = "◎"
 
-                If CheckBox6.Checked = True Then partDate = strMark & PN & Replace(Mid(Trim(imgexif("DateTimeOriginal").value), 1, 10), ":", "/") & "  "
+                If CheckBox6.Checked = True Then partDate = strMark & strDateLabel & Replace(Mid(Trim(imgexif("DateTimeOriginal").value), 1, 10), ":", "/") & "  "
                 If CheckBox8.Checked = True Then
                     partNo = Replace(Mid(fname, InStrRev(fname, IO.Path.DirectorySeparatorChar) + 1), imgFile.extension, "")
                     strNoChars = ""
                     For idx = 1 To Len(partNo)
                         If Asc(Mid(partNo, idx, 1)) > 0 Then strNoChars = strNoChars & Mid(partNo, idx, 1)
                     Next
-                    partNo = strMark & BL & strNoChars & "  "
+                    partNo = strMark & strNoLabel & strNoChars & "  "
                 Else
-                    partNo = strMark & BL & Replace(Mid(fname, InStrRev(fname, IO.Path.DirectorySeparatorChar) + 1), imgFile.extension, "") & "  "
+                    partNo = strMark & strNoLabel & Replace(Mid(fname, InStrRev(fname, IO.Path.DirectorySeparatorChar) + 1), imgFile.extension, "") & "  "
                 End If
 
                 If Trim(TextBox11.Text) <> "" Then
-                    partLocation = strMark & PGN & Trim(TextBox11.Text) & "  "
+                    partLocation = strMark & strLocationLabel & Trim(TextBox11.Text) & "  "
                 Else
-                    partLocation = strMark & PGN & strLocation & "  "
+                    partLocation = strMark & strLocationLabel & strLocation & "  "
                 End If
 
-                If ComboBox6.Text = "慈發處" And Trim(partLocation) = "" Then partLocation = strMark & PGN & "      "
+                If ComboBox6.Text = "慈發處" And Trim(partLocation) = "" Then partLocation = strMark & strLocationLabel & "      "
                 If ComboBox6.Text = "訪視2" Then
                     partLocation = strLocation
                     If Trim(TextBox11.Text) <> "" Then partLocation = Trim(TextBox11.Text)
@@ -1181,7 +1181,7 @@ Partial Public Class Form7
                         Asc("z")))) Then strAuthorChars = strAuthorChars & Mid(strAuthor, idx, 1)
                 Next
 
-                If CheckBox7.Checked = True Then partAuthor = strMark & XY & strAuthorChars & "  "
+                If CheckBox7.Checked = True Then partAuthor = strMark & strPhotographerLabel & strAuthorChars & "  "
                 strCaption = partDate & partNo & partLocation & partAuthor
                 If ComboBox6.Text = "訪視1" Then
                     strCaption = partLocation & partDate & partAuthor & partNo
