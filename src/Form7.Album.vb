@@ -107,7 +107,7 @@ Partial Public Class Form7
         If IsNumeric(TextBox13.Text) = True Then
             tmpFontSize = Val(TextBox13.Text)
         End If
-        Dim tmpdocx
+        Dim strFolderName
         ' Any path containing ".doc", ".docx" included, appends to that document. Only the
         ' bottom margin and footer distance are changed there. Otherwise a new document gets
         ' all margins, using the fixed defaults when a box is not numeric.
@@ -173,8 +173,8 @@ Partial Public Class Form7
             ' Both of these lines give the name of the folder holding the photos.
             ' "C:\a\b\x.jpg" becomes "C:\a\b" and then "b". An explorer path "C:\a\b\" gives
             ' "b" too.
-            tmpdocx = Mid(fullname, 1, InStrRev(fullname, IO.Path.DirectorySeparatorChar) - 1)
-            tmpdocx = Mid(tmpdocx, InStrRev(tmpdocx, IO.Path.DirectorySeparatorChar) + 1)
+            strFolderName = Mid(fullname, 1, InStrRev(fullname, IO.Path.DirectorySeparatorChar) - 1)
+            strFolderName = Mid(strFolderName, InStrRev(strFolderName, IO.Path.DirectorySeparatorChar) + 1)
             If ComboBox6.Text = "慈發處" Then
                 ' Outline view lets SeekView move the selection into the first-page header, so
                 ' the logo and text go into the header and not the body.
@@ -280,7 +280,7 @@ Partial Public Class Form7
                     wdApp.ActiveWindow.View.Type = Word.WdViewType.wdOutlineView
                     wdApp.ActiveWindow.View.SeekView = Word.WdSeekView.wdSeekPrimaryHeader
                     ' CheckBox3 replaces the header text with that folder name.
-                    If CheckBox3.Checked = True Then strTest = tmpdocx
+                    If CheckBox3.Checked = True Then strTest = strFolderName
                     wdApp.ActiveWindow.ActivePane.Selection.InsertAfter(strTest)
                     wdApp.Selection.ParagraphFormat.Alignment = Word.WdParagraphAlignment.wdAlignParagraphCenter
 
