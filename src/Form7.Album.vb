@@ -202,10 +202,10 @@ Partial Public Class Form7
                 wdApp.ActiveWindow.View.Type = Word.WdViewType.wdOutlineView
                 wdApp.ActiveWindow.View.SeekView = Word.WdSeekView.wdSeekPrimaryHeader
 
-                Dim strTest
-                strTest = TextBox19.Text & vbCrLf & TextBox20.Text
+                Dim strHeader
+                strHeader = TextBox19.Text & vbCrLf & TextBox20.Text
                 If Trim(TextBox19.Text & TextBox20.Text) <> "" Then
-                    wdApp.ActiveWindow.ActivePane.Selection.InsertAfter(strTest)
+                    wdApp.ActiveWindow.ActivePane.Selection.InsertAfter(strHeader)
                     With wdApp.Selection.ParagraphFormat
                         .Alignment = Word.WdParagraphAlignment.wdAlignParagraphLeft
                         .CharacterUnitLeftIndent = 0
@@ -247,10 +247,10 @@ Partial Public Class Form7
                 wdApp.ActiveWindow.View.SeekView = Word.WdSeekView.wdSeekMainDocument
                 wdApp.ActiveWindow.View.Type = Word.WdViewType.wdOutlineView
                 wdApp.ActiveWindow.View.SeekView = Word.WdSeekView.wdSeekPrimaryHeader
-                Dim strTest
-                strTest = TextBox19.Text & vbCrLf & TextBox20.Text
+                Dim strHeader
+                strHeader = TextBox19.Text & vbCrLf & TextBox20.Text
                 If Trim(TextBox19.Text & TextBox20.Text) <> "" Then
-                    wdApp.ActiveWindow.ActivePane.Selection.InsertAfter(strTest)
+                    wdApp.ActiveWindow.ActivePane.Selection.InsertAfter(strHeader)
                     With wdApp.Selection.ParagraphFormat
                         .Alignment = Word.WdParagraphAlignment.wdAlignParagraphLeft
                         .CharacterUnitLeftIndent = 0
@@ -274,14 +274,14 @@ Partial Public Class Form7
 
             End If
             If ComboBox6.Text = "北區" Then
-                Dim strTest
-                strTest = TextBox19.Text & vbCrLf & TextBox20.Text
+                Dim strHeader
+                strHeader = TextBox19.Text & vbCrLf & TextBox20.Text
                 If Trim(TextBox19.Text & TextBox20.Text) <> "" Or CheckBox3.Checked = True Then
                     wdApp.ActiveWindow.View.Type = Word.WdViewType.wdOutlineView
                     wdApp.ActiveWindow.View.SeekView = Word.WdSeekView.wdSeekPrimaryHeader
                     ' CheckBox3 replaces the header text with that folder name.
-                    If CheckBox3.Checked = True Then strTest = strFolderName
-                    wdApp.ActiveWindow.ActivePane.Selection.InsertAfter(strTest)
+                    If CheckBox3.Checked = True Then strHeader = strFolderName
+                    wdApp.ActiveWindow.ActivePane.Selection.InsertAfter(strHeader)
                     wdApp.Selection.ParagraphFormat.Alignment = Word.WdParagraphAlignment.wdAlignParagraphCenter
 
                     With wdApp.Selection.Font
