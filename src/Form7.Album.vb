@@ -519,20 +519,20 @@ Partial Public Class Form7
                 File.Delete(strImagefile)
             End If
 
-            Dim ImgMaxRows, ImgMaxCols, sFontSize As Integer
-            ImgMaxRows = 4
-            If IsNumeric(TextBox16.Text) = True Then ImgMaxRows = Val(TextBox16.Text)
-            ImgMaxCols = 14
-            If IsNumeric(TextBox17.Text) = True Then ImgMaxCols = Val(TextBox17.Text)
-            sFontSize = 72
-            If IsNumeric(TextBox4.Text) = True Then sFontSize = Val(TextBox4.Text)
+            Dim intCaptionGap, intCaptionWiden, intCaptionHeight As Integer
+            intCaptionGap = 4
+            If IsNumeric(TextBox16.Text) = True Then intCaptionGap = Val(TextBox16.Text)
+            intCaptionWiden = 14
+            If IsNumeric(TextBox17.Text) = True Then intCaptionWiden = Val(TextBox17.Text)
+            intCaptionHeight = 72
+            If IsNumeric(TextBox4.Text) = True Then intCaptionHeight = Val(TextBox4.Text)
 
-            ' The caption box is centred on the page and widened by ImgMaxCols points on each
-            ' side. It sits ImgMaxRows points below the frame and is sFontSize points tall. On
+            ' The caption box is centred on the page and widened by intCaptionWiden points on each
+            ' side. It sits intCaptionGap points below the frame and is intCaptionHeight points tall. On
             ' a 595-point-wide page with a 425-point tmpWidth and the defaults, left = (595 −
             ' 425) / 2 − 14 = 71 and width = 425 + 28 = 453.
             With wdDoc.Shapes.AddTextbox(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, (wdDoc.PageSetup.PageWidth - _
-                tmpWidth) / 2 - ImgMaxCols, posTop + intMaxHeight + ImgMaxRows, tmpWidth + 2 * ImgMaxCols, sFontSize)
+                tmpWidth) / 2 - intCaptionWiden, posTop + intMaxHeight + intCaptionGap, tmpWidth + 2 * intCaptionWiden, intCaptionHeight)
                 .Select()
             End With
 
@@ -876,7 +876,7 @@ Partial Public Class Form7
             ' plus the header distance. Its height is TextBox3 in centimetres, or 9.8 when that is
             ' not a number.
             With wdDoc.Shapes.AddTextbox(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, (wdDoc.PageSetup.PageWidth - _
-                tmpWidth) / 2 - ImgMaxCols, wdDoc.PageSetup.TopMargin + wdDoc.PageSetup.HeaderDistance, tmpWidth + 2 * ImgMaxCols, wdApp.CentimetersToPoints(IIf(IsNumeric(TextBox3.Text), Val(TextBox3.Text), 9.8)))
+                tmpWidth) / 2 - intCaptionWiden, wdDoc.PageSetup.TopMargin + wdDoc.PageSetup.HeaderDistance, tmpWidth + 2 * intCaptionWiden, wdApp.CentimetersToPoints(IIf(IsNumeric(TextBox3.Text), Val(TextBox3.Text), 9.8)))
                 .Select()
             End With
             wdApp.Selection.Range.Select()
@@ -1085,18 +1085,18 @@ Partial Public Class Form7
                     File.Delete(strImagefile)
                 End If
 
-                Dim ImgMaxRows, ImgMaxCols, sFontSize As Integer
-                ImgMaxRows = 4
-                If IsNumeric(TextBox16.Text) = True Then ImgMaxRows = Val(TextBox16.Text)
-                ImgMaxCols = 14
-                If IsNumeric(TextBox17.Text) = True Then ImgMaxCols = Val(TextBox17.Text)
-                sFontSize = 72
-                If IsNumeric(TextBox4.Text) = True Then sFontSize = Val(TextBox4.Text)
+                Dim intCaptionGap, intCaptionWiden, intCaptionHeight As Integer
+                intCaptionGap = 4
+                If IsNumeric(TextBox16.Text) = True Then intCaptionGap = Val(TextBox16.Text)
+                intCaptionWiden = 14
+                If IsNumeric(TextBox17.Text) = True Then intCaptionWiden = Val(TextBox17.Text)
+                intCaptionHeight = 72
+                If IsNumeric(TextBox4.Text) = True Then intCaptionHeight = Val(TextBox4.Text)
 
                 ' Same caption box as for the first photo. posTop is read from the table just
                 ' added, so each box follows its own frame.
                 With wdDoc.Shapes.AddTextbox(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, (wdDoc.PageSetup.PageWidth - _
-                    tmpWidth) / 2 - ImgMaxCols, posTop + intMaxHeight + ImgMaxRows, tmpWidth + 2 * ImgMaxCols, sFontSize)
+                    tmpWidth) / 2 - intCaptionWiden, posTop + intMaxHeight + intCaptionGap, tmpWidth + 2 * intCaptionWiden, intCaptionHeight)
                     .Select()
                 End With
 
