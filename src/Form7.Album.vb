@@ -100,12 +100,12 @@ Partial Public Class Form7
         Dim intMaxHeight As Integer = 0
         Dim rgX As Integer = 0
         Dim rgY As Integer = 0
-        Dim tmpFontSize As Integer
+        Dim intFontSize As Integer
         ' The font size is an integer, so a fractional FontDialog1 size is rounded. A numeric
         ' TextBox13 overrides it.
-        tmpFontSize = FontDialog1.Font.Size
+        intFontSize = FontDialog1.Font.Size
         If IsNumeric(TextBox13.Text) = True Then
-            tmpFontSize = Val(TextBox13.Text)
+            intFontSize = Val(TextBox13.Text)
         End If
         Dim strFolderName
         ' Any path containing ".doc", ".docx" included, appends to that document. Only the
@@ -214,7 +214,7 @@ Partial Public Class Form7
                     End With
                     With wdApp.Selection.Font
                         .Name = FontDialog1.Font.Name
-                        .Size = tmpFontSize
+                        .Size = intFontSize
                         .NameOther = FontDialog1.Font.Name
                         .NameFarEast = FontDialog1.Font.Name
                         .Bold = FontDialog1.Font.Bold
@@ -286,7 +286,7 @@ Partial Public Class Form7
 
                     With wdApp.Selection.Font
                         .Name = FontDialog1.Font.Name
-                        .Size = tmpFontSize
+                        .Size = intFontSize
                         .NameOther = FontDialog1.Font.Name
                         .NameFarEast = FontDialog1.Font.Name
                         .Bold = FontDialog1.Font.Bold
@@ -834,7 +834,7 @@ Partial Public Class Form7
 
             With wdApp.Selection.Font
                 .Name = FontDialog1.Font.Name
-                .Size = tmpFontSize
+                .Size = intFontSize
                 .NameOther = FontDialog1.Font.Name
                 .NameFarEast = FontDialog1.Font.Name
                 .Bold = FontDialog1.Font.Bold
@@ -979,7 +979,7 @@ Partial Public Class Form7
                 If Trim(TextBox18.Text) <> "" And (strNewPage = "Y" Or imgCount = 1) Then
                     With wdApp.Selection
                         .Font.Name = FontDialog1.Font.Name
-                        .Font.Size = tmpFontSize
+                        .Font.Size = intFontSize
                         .Font.NameOther = FontDialog1.Font.Name
                         .Font.NameFarEast = FontDialog1.Font.Name
                         .Font.Bold = FontDialog1.Font.Bold
@@ -1354,7 +1354,7 @@ Partial Public Class Form7
 
                 With wdApp.Selection.Font
                     .Name = FontDialog1.Font.Name
-                    .Size = tmpFontSize
+                    .Size = intFontSize
                     .NameOther = FontDialog1.Font.Name
                     .NameFarEast = FontDialog1.Font.Name
                     .Bold = FontDialog1.Font.Bold
